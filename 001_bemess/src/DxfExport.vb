@@ -98,7 +98,7 @@ Module DxfExport
             Dim f1 As String
             Dim einh As String
             einh = "N"
-            If Form3.ComboBox12.Text = "kN/m² und m" Then einh = "kN"
+            If Form3.ComboBox12.Text = "kN/m*m und m" Then einh = "kN"
             ' Only these exact texts change the unit suffix. Anything else keeps "N".
             If Form3.ComboBox12.Text = "keine Einheiten" Then einh = ""
 
@@ -1265,4 +1265,80 @@ L0:
 
 
     End Sub
+    ''' <summary>
+    ''' Loads the FEM structure file (Text1 when wert_1 is 0, TextBox15 when 1) into the model
+    ''' arrays: the counts, the nodes, the groups, the elements, the edge lines, the supports and
+    ''' the load cases, one record a line. Each load replaces the previous model.
+    ''' </summary>
+    Public Sub einladen()
+        Dim datei As String
+        If wert_1 = 0 Then datei = Form3.Text1.Text Else datei = Form3.TextBox15.Text
+        neck = 0 : ElementCapacity = 0 : ngrup = 0 : nelka = 0 : nrand = 0 : nlast = 0
+        If datei = "" OrElse Dir(datei) = "" Then
+            MsgBox("FEM-Datei ist nicht vorhanden!")
+            Exit Sub
+        End If
+        Dim sr As New System.IO.StreamReader(datei)
+        Dim z() As String = zeile_zerlegen(sr)
+        neck = Val(z(0)) : ElementCapacity = Val(z(1)) : ngrup = Val(z(2))
+        nelka = Val(z(3)) : nrand = Val(z(4)) : nlast = Val(z(5))
+        ReDim ElementResults(neck, 3)
+        ReDim AbaValues(neck, 6)
+        ReDim ElementLinks(ElementCapacity, 8)
+        ReDim LoadEntries(ElementCapacity)
+        ReDim NodeLinks(Math.Max(ngrup, 100), 5)
+        ReDim ElementLinksKa(Math.Max(nelka, 100), 2)
+        Dim i, j, c As Integer
+        For i = 1 To neck
+            z = zeile_zerlegen(sr)
+            For j = 1 To 3
+                ElementResults(i, j) = Val(z(j - 1))
+            Next j
+        Next i
+        For i = 1 To ngrup
+            z = zeile_zerlegen(sr)
+            For j = 1 To 3
+                NodeLinks(i, j) = Val(z(j - 1))
+            Next j
+        Next i
+        For i = 1 To ElementCapacity
+            z = zeile_zerlegen(sr)
+            LoadEntries(i) = Val(z(0))
+            For j = 1 To Math.Min(z.Length - 1, 8)
+                ElementLinks(i, j) = Val(z(j))
+            Next j
+        Next i
+        For i = 1 To nelka
+            z = zeile_zerlegen(sr)
+            ElementLinksKa(i, 1) = Val(z(0)) : ElementLinksKa(i, 2) = Val(z(1))
+        Next i
+        For i = 1 To nrand
+            z = zeile_zerlegen(sr)
+            NodeResults(i, 1) = Val(z(0)) : NodeResults(i, 2) = Val(z(1))
+        Next i
+        For c = 1 To nlast
+            z = zeile_zerlegen(sr)
+            LayerIndex(c, 2) = Val(z(0)) : LayerIndex(c, 1) = Val(z(1))
+            For i = 1 To LayerIndex(c, 1)
+                z = zeile_zerlegen(sr)
+                For j = 1 To 3
+                    LayerResults(i, j, c) = Val(z(j - 1))
+                Next j
+            Next i
+        Next c
+        sr.Close()
+    End Sub
+
+    ''' <summary>
+    ''' One record of the FEM or STA file: its numbers split at the blanks. A missing line gives
+    ''' zeros, so a short file leaves the remaining values at 0.
+    ''' </summary>
+    Public Function zeile_zerlegen(ByVal sr As System.IO.StreamReader) As String()
+        Dim zeile As String = sr.ReadLine()
+        If zeile Is Nothing Then zeile = ""
+        Dim z() As String = zeile.Split(New Char() {" "c, Chr(9)}, StringSplitOptions.RemoveEmptyEntries)
+        If z.Length < 17 Then ReDim Preserve z(16)
+        Return z
+    End Function
+
 End Module

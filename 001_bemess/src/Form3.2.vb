@@ -206,7 +206,8 @@ fehler:
 		End If
 	End Sub
 
-    Private Sub Button4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Button4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button4.Click
+        Call means_mit_cmd_starten()
     End Sub
 
     Private Sub Button5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button5.Click
@@ -774,5 +775,39 @@ labelf1:
         Call DxfExport.dxf_erstellen()
     End Sub
 
+
+    Private Declare Function PInvokeGetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
+
+    ''' <summary>
+    ''' Writes default.txt in the order default_einladen reads it: three leading lines, then each
+    ''' value followed by its label.
+    ''' </summary>
+    Sub default_erzeugen()
+        sAppPath1 = System.AppDomain.CurrentDomain.BaseDirectory
+        ChDrive(Mid(sAppPath1, 1, 1))
+        ChDir(sAppPath1)
+        sapppath1_haupt = sAppPath1
+        Dim objWriter As New System.IO.StreamWriter(sapppath1_haupt & "default.txt")
+        objWriter.WriteLine(Me.Text)
+        objWriter.WriteLine(Label16.Text)
+        objWriter.WriteLine(Label31.Text)
+        objWriter.WriteLine(ComboBox4.Text)
+        objWriter.WriteLine(Label17.Text)
+        objWriter.WriteLine(ComboBox6.Text)
+        objWriter.WriteLine(Label19.Text)
+        objWriter.WriteLine(ComboBox5.Text)
+        objWriter.WriteLine(Label18.Text)
+        objWriter.WriteLine(TextBox14.Text)
+        objWriter.WriteLine(Label53.Text)
+        objWriter.WriteLine(ComboBox9.Text)
+        objWriter.WriteLine(Label30.Text)
+        objWriter.WriteLine(ComboBox7.Text)
+        objWriter.WriteLine(Label29.Text)
+        objWriter.WriteLine(TextBox13.Text)
+        objWriter.WriteLine(Label28.Text)
+        objWriter.WriteLine(ComboBox10.Text)
+        objWriter.WriteLine(Label32.Text)
+        objWriter.Close()
+    End Sub
 
 End Class

@@ -418,4 +418,76 @@ fehler:
 fehler1:
     End Sub
 
+
+    ''' <summary>
+    ''' Writes the settings in exactly the order setting_einladen reads them. wert = 10 writes to
+    ''' the file named in setting_name instead of setting.col.
+    ''' </summary>
+    Public Sub setting_erzeugen()
+        Dim datei As String
+        sAppPath1 = System.AppDomain.CurrentDomain.BaseDirectory
+        ChDrive(Mid(sAppPath1, 1, 1))
+        ChDir(sAppPath1)
+        sapppath1_haupt = sAppPath1
+        datei = sapppath1_haupt & "setting.col"
+        If wert = 10 Then
+            datei = setting_name
+            wert = 0
+        End If
+        Dim writer As New System.IO.StreamWriter(datei)
+        writer.WriteLine(IIf(CheckBox1.Checked, "1", "0"))
+        writer.WriteLine(Label64.Text)
+        writer.WriteLine(IIf(CheckBox6.Checked, "1", "0"))
+        writer.WriteLine(Label65.Text)
+        writer.WriteLine(IIf(CheckBox14.Checked, "1", "0"))
+        writer.WriteLine(Label66.Text)
+        writer.WriteLine(IIf(CheckBox15.Checked, "1", "0"))
+        writer.WriteLine(Label67.Text)
+        writer.WriteLine(IIf(CheckBox11.Checked, "1", "0"))
+        writer.WriteLine(Label68.Text)
+        writer.WriteLine(IIf(CheckBox12.Checked, "1", "0"))
+        writer.WriteLine(Label69.Text)
+        writer.WriteLine(IIf(CheckBox13.Checked, "1", "0"))
+        writer.WriteLine(Label70.Text)
+        writer.WriteLine(IIf(CheckBox4.Checked, "1", "0"))
+        writer.WriteLine(ComboBox8.Text)
+        writer.WriteLine(IIf(CheckBox3.Checked, "1", "0"))
+        writer.WriteLine(IIf(CheckBox2.Checked, "1", "0"))
+        writer.WriteLine(ComboBox11.Text)
+        writer.WriteLine(IIf(CheckBox5.Checked, "1", "0"))
+        writer.WriteLine(IIf(CheckBox7.Checked, "1", "0"))
+        writer.WriteLine(IIf(CheckBox8.Checked, "1", "0"))
+        writer.WriteLine(Label13.Text)
+        writer.WriteLine(Label58.Text)
+        writer.WriteLine(Label59.Text)
+        writer.WriteLine(Label60.Text)
+        writer.WriteLine(Label61.Text)
+        writer.WriteLine(Label62.Text)
+        writer.WriteLine(Label63.Text)
+        writer.WriteLine(TextBox2.Text)
+        writer.WriteLine(ComboBox12.Text)
+        writer.WriteLine(ComboBox13.Text)
+        writer.Close()
+        ilast = Val(ComboBox13.Text)
+    End Sub
+
+    Public Sub setting_datei_mit_dialog_einladen()
+        OpenFileDialog1.InitialDirectory = sAppPath1
+        OpenFileDialog1.CheckFileExists = True
+        OpenFileDialog1.Filter = "Legende (*.col)|*.col|Alle Dateien (*.*)|*.*"
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+        setting_name = OpenFileDialog1.FileName
+        wert = 10
+        Call setting_einladen()
+    End Sub
+
+    Public Sub setting_datei_mit_dialog_sichern()
+        SaveFileDialog1.InitialDirectory = sAppPath1
+        SaveFileDialog1.DefaultExt = "col"
+        SaveFileDialog1.Filter = "Legende (*.col)|*.col|Alle Dateien (*.*)|*.*"
+        If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+        setting_name = SaveFileDialog1.FileName
+        wert = 10
+        Call setting_erzeugen()
+    End Sub
 End Class

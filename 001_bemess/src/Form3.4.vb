@@ -118,9 +118,9 @@ Partial Public Class Form3
 
     Private Sub Button21_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
 
-        ' Index 3 is below 5, so this does not trigger the language switch in
-        ' TabControl1_SelectedIndexChanged.
-        TabControl1.SelectTab(3)
+        ' Index 2 is the "DXF Output" tab with the output settings. It is below 5, so this does
+        ' not trigger the language switch in TabControl1_SelectedIndexChanged.
+        TabControl1.SelectTab(2)
 
     End Sub
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
@@ -438,5 +438,38 @@ Partial Public Class Form3
             farben_gedreht = 1
             farben_drehen2()
         End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Call texteditor_suchen()
+    End Sub
+
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+        Call cad_datei_suchen()
+    End Sub
+
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+        Call exe_datei_suchen()
+    End Sub
+
+    ' wert picks the file handed to the CAD system: 1 the DXF input, 2 the DXF output.
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        wert = 1
+        Call cad_mit_cmd_starten()
+        wert = 0
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        wert = 2
+        Call cad_mit_cmd_starten()
+        wert = 0
+    End Sub
+
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Call default_erzeugen()
     End Sub
 End Class

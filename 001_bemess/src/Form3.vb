@@ -197,8 +197,8 @@ Partial Public Class Form3
             ComboBox8.Items.Add("SIGYY")
             ComboBox8.Items.Add("SIGZZ")
             ComboBox8.Items.Add("SIGXY")
-            ComboBox8.Items.Add("SIGXZ")
             ComboBox8.Items.Add("SIGYZ")
+            ComboBox8.Items.Add("SIGXZ")
             ComboBox8.Items.Add("S1 Principal Stress")
             ComboBox8.Items.Add("S3 Principal Stress")
             ComboBox8.Items.Add("Bending Moment MXX")
@@ -223,7 +223,7 @@ Partial Public Class Form3
     End Sub
 
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         sAppPath1 = System.AppDomain.CurrentDomain.BaseDirectory
