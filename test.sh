@@ -6,6 +6,8 @@ bash build.sh || exit 1
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48"
 export HOME=$(mktemp -d) PATH="$PWD/stubs:$PATH"
 mkdir -p "$HOME/.local"
+# The tests start from the program folder as shipped.
+(cd 001_bemess/tests/bin/Debug && rm -f setting.col default.txt jobfile screenxy dxf1 means.tmp stubs.log && cp ../../../src/pfade.dat .)
 status=0 passed=0 failed=0
 for tests in 001_bemess/tests/bin/Debug/BemessTests.dll 002_mv10shell/tests/bin/Debug/ShellTests.dll; do
     # The runner is copied beside the tests and keeps to its own AppDomain, so that the program
