@@ -52,6 +52,11 @@ Module Helpers
         Return f
     End Function
 
+    ''' <summary>The colour dialog as the program shows it (its default instance).</summary>
+    Public Function Farbwahl() As Form5
+        Return Global.bemess.My.MyProject.Forms.Form5
+    End Function
+
     Public Sub Schreiben(ByVal datei As String, ByVal ParamArray zeilen() As String)
         File.WriteAllLines(Path.Combine(Programmordner, datei), zeilen)
     End Sub
