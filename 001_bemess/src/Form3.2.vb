@@ -628,7 +628,7 @@ lable21:
 		dxfpath = " "
 		letzte = Len(TextBox8.Text)
 		For i = letzte To 1 Step -1
-			If Mid(TextBox8.Text, i, 1) = "\" Then
+			If Mid(TextBox8.Text, i, 1) = "\" Or Mid(TextBox8.Text, i, 1) = System.IO.Path.DirectorySeparatorChar Then
 				dxf = Mid(TextBox8.Text, i + 1, Len(TextBox8.Text))
 				dxfpath = Mid(TextBox8.Text, 1, i)
 				Exit For

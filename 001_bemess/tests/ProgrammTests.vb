@@ -1,0 +1,89 @@
+Imports bemess
+
+Public Class ProgrammTests
+    Private Shared ReadOnly Stubs As String = Path.GetFullPath(Programmordner & "../../../../stubs/")
+
+    <Fact>
+    Public Sub Testversion_zaehlt_Tage_und_zeigt_Form4_nach_Ablauf()
+        AufUi(Sub()
+                  Dim f As Form3 = Hauptfenster()
+                  Assert.Equal(1, mku_testversion)
+                  Assert.False(Global.bemess.My.MyProject.Forms.Form4.Visible)
+                  Assert.True(f.Enabled)
+                  f.Button26.PerformClick()
+                  Assert.Equal({"Your License is OK 1 / 120 "}, Meldungen)
+              End Sub)
+        ' The first use lies before the trial's days, stored through the code's own key strings.
+        Try
+            AufUi(Sub()
+                      Dim f As Form3 = Hauptfenster()
+                      My.Computer.Registry.SetValue(mk1, mk2, CStr(Today.AddDays(-120)))
+                      CheckTestVersion()
+                      Assert.True(Global.bemess.My.MyProject.Forms.Form4.Visible)
+                      Assert.False(f.Enabled)
+                  End Sub)
+        Finally
+            My.Computer.Registry.SetValue(mk1, mk2, CStr(Today))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Suchen_Kurzname_und_falscher_CAD_Pfad()
+        AufUi(Sub()
+                  Dim f As Form3 = Hauptfenster()
+                  Assert.Equal(Programmordner & "pfade.dat", f.GetShortPathname(Programmordner & "pfade.dat"))
+                  Assert.Equal("test.fem", f.GetShortPathname("/nicht/da.fem"))
+                  f.TextBox1.Text = "/nicht/cad"
+                  f.Button3.PerformClick()
+                  Assert.Equal({"Der Pfad für das CAD-System ist fehlerhaft : /nicht/cad"}, Meldungen)
+                  f.TextBox4.Text = Stubs & "fem-system"
+                  f.pfad_datei_erzeugen()
+              End Sub)
+        Try
+            AufUi(Sub() Assert.Equal(Stubs & "fem-system", Hauptfenster().TextBox4.Text))
+        Finally
+            File.Copy(Programmordner & "../../../src/pfade.dat", Programmordner & "pfade.dat", True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Schritt_1_und_2_erzeugen_FEM_und_STA_Datei_ueber_die_Stand_ins()
+        Dim dxf As String = DxfTests.Datei("zeichnung.dxf", "0", "SECTION", "2", "ENTITIES",
+                                           "0", "LINE", "8", "0", "10", "0", "20", "0", "30", "0", "11", "2", "21", "0", "31", "0",
+                                           "0", "LINE", "8", "0", "10", "2", "20", "0", "30", "0", "11", "2", "21", "1.5", "31", "0",
+                                           "0", "ENDSEC", "0", "EOF")
+        Dim fem As String = Path.ChangeExtension(dxf, "fem")
+        Dim sta As String = Path.ChangeExtension(dxf, "STA")
+        File.Delete(fem) : File.Delete(sta)
+        Try
+            AufUi(Sub()
+                      Dim f As Form3 = Hauptfenster()
+                      f.TextBox8.Text = dxf
+                      f.Text1.Text = "/nicht/da.fem"
+                      f.Button18.PerformClick()
+                      Assert.Equal({"FEM-Datei ist nicht vorhanden!"}, Meldungen)
+                      f.Button17.PerformClick()
+                      Assert.Equal(fem, f.Text1.Text)
+                      f.Button5.PerformClick()
+                      Assert.True(WartenAuf(fem))
+                      f.Button18.PerformClick()
+                      Assert.True(WartenAuf(sta))
+                      wert_1 = 0
+                      einladen()
+                  End Sub)
+            Assert.Equal(3, neck)
+            Assert.Equal(2, ElementCapacity)
+            Assert.Equal(1.5!, ElementResults(ElementLinks(2, 2), 2))
+            For Each datei As String In {"pfade.dat", "default.txt", "dxf1", "means.tmp"}
+                Assert.True(File.Exists(Programmordner & datei), datei)
+            Next
+            Assert.Equal({"KPD", fem, sta}, File.ReadAllLines(Programmordner & "jobfile").Take(3))
+            Assert.Equal("3 0", File.ReadAllLines(sta)(0))
+        Finally
+            File.Copy(Programmordner & "../../../src/pfade.dat", Programmordner & "pfade.dat", True)
+            File.Delete(Programmordner & "jobfile")
+            File.Delete(Programmordner & "default.txt")
+        End Try
+    End Sub
+
+End Class
