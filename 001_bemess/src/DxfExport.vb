@@ -1288,6 +1288,7 @@ L0:
         ReDim LoadEntries(ElementCapacity)
         ReDim NodeLinks(Math.Max(ngrup, 100), 5)
         ReDim ElementLinksKa(Math.Max(nelka, 100), 2)
+        ReDim LayerIndex(20, 2)
         Dim i, j, c As Integer
         For i = 1 To neck
             z = zeile_zerlegen(sr)

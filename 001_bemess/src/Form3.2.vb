@@ -641,11 +641,12 @@ lable21:
 		dxf = Mid(dxf, 1, Len(dxf) - 3) & "fem"
 		Text1.Text = dxfpath & dxf
 
-		' Replaces the last three characters again, so "haus.fem" becomes "haus.sta" for Text2.
-		dxf = Mid(dxf, 1, Len(dxf) - 3) & "sta"
+		' Replaces the last three characters again, so "haus.fem" becomes "haus.STA" for Text2,
+		' the output name that Button18 writes to the jobfile.
+		dxf = Mid(dxf, 1, Len(dxf) - 3) & "STA"
 		Text2.Text = dxfpath & dxf
 
-		' Cuts five characters from the .sta name and appends "b.dxf", so "haus.sta" becomes
+		' Cuts five characters from the .STA name and appends "b.dxf", so "haus.STA" becomes
 		' "haub.dxf" for Text4.
 		dxf = Mid(dxf, 1, Len(dxf) - 5) & "b.dxf"
 		Text4.Text = dxfpath & dxf

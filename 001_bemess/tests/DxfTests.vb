@@ -21,11 +21,11 @@ Public Class DxfTests
         Return linien.Select(Function(l) Val(l("10")) & "," & Val(l("20")) & "-" & Val(l("11")) & "," & Val(l("21"))).ToList()
     End Function
 
-    Private Shared Function Texte(ByVal dxf As String, ByVal layer As String) As List(Of String)
+    Public Shared Function Texte(ByVal dxf As String, ByVal layer As String) As List(Of String)
         Return Auf(DxfEntities(dxf), "TEXT", layer).Select(Function(t) t("1")).ToList()
     End Function
 
-    Private Shared Sub Ausgaben(ByVal f As Form3, ByVal ParamArray an() As CheckBox)
+    Public Shared Sub Ausgaben(ByVal f As Form3, ByVal ParamArray an() As CheckBox)
         For Each c As CheckBox In {f.CheckBox1, f.CheckBox2, f.CheckBox3, f.CheckBox4, f.CheckBox5, f.CheckBox6, f.CheckBox7, f.CheckBox8, f.CheckBox11, f.CheckBox12, f.CheckBox13, f.CheckBox14, f.CheckBox15}
             c.Checked = an.Contains(c)
         Next
@@ -55,6 +55,26 @@ Public Class DxfTests
         Assert.Equal(4, Auf(e, "LINE", "Lastfall  1 Knotenbelastung").Count)
         Assert.Contains("-10.00N", Texte(dxf, "Lastfall  1 Knotenbelastung"))
         Assert.Contains("cad-system: " & dxf, File.ReadAllText(Programmordner & "stubs.log"))
+    End Sub
+
+    <Fact>
+    Public Sub Ein_zweites_Modell_zeichnet_keine_Lastfaelle_des_ersten()
+        Dim dxf As String = Datei("lastfaelle.dxf")
+        Dim zwei() As String = {"6 2 1 2 2 2"}.Concat(Modell.Skip(1)).Concat({"3 1", "1 0 -5"}).ToArray()
+        Dim keine() As String = {"6 2 1 2 2 0"}.Concat(Modell.Skip(1).Take(Modell.Length - 3)).ToArray()
+        AufUi(Sub()
+                  Dim f As Form3 = Hauptfenster()
+                  f.Text4.Text = dxf
+                  f.TextBox1.Text = Path.GetFullPath(Programmordner & "../../../../stubs/cad-system")
+                  Ausgaben(f, f.CheckBox15)
+                  ilast = 2
+                  f.Text1.Text = Datei("zwei.fem", zwei)
+                  f.Button23.PerformClick()
+                  Assert.Equal(2, Auf(DxfEntities(dxf), "LINE", "Lastfall  2 Flächenbelastung").Count)
+                  f.Text1.Text = Datei("keine.fem", keine)
+                  f.Button23.PerformClick()
+              End Sub)
+        Assert.Empty(DxfEntities(dxf).Where(Function(e) e.ContainsKey("8") AndAlso e("8").StartsWith("Lastfall")))
     End Sub
 
     <Fact>

@@ -47,14 +47,15 @@ Public Class ProgrammTests
     End Sub
 
     <Fact>
-    Public Sub Schritt_1_und_2_erzeugen_FEM_und_STA_Datei_ueber_die_Stand_ins()
+    Public Sub Schritt_1_2_und_3_ueber_die_Stand_ins_mit_den_generierten_Namen()
         Dim dxf As String = DxfTests.Datei("zeichnung.dxf", "0", "SECTION", "2", "ENTITIES",
                                            "0", "LINE", "8", "0", "10", "0", "20", "0", "30", "0", "11", "2", "21", "0", "31", "0",
                                            "0", "LINE", "8", "0", "10", "2", "20", "0", "30", "0", "11", "2", "21", "1.5", "31", "0",
                                            "0", "ENDSEC", "0", "EOF")
         Dim fem As String = Path.ChangeExtension(dxf, "fem")
         Dim sta As String = Path.ChangeExtension(dxf, "STA")
-        File.Delete(fem) : File.Delete(sta)
+        Dim ergebnis As String = DxfTests.Datei("zeichnunb.dxf")
+        File.Delete(fem) : File.Delete(sta) : File.Delete(ergebnis)
         Try
             AufUi(Sub()
                       Dim f As Form3 = Hauptfenster()
@@ -68,9 +69,11 @@ Public Class ProgrammTests
                       Assert.True(WartenAuf(fem))
                       f.Button18.PerformClick()
                       Assert.True(WartenAuf(sta))
-                      wert_1 = 0
-                      einladen()
+                      DxfTests.Ausgaben(f, f.CheckBox2)
+                      f.Button8.PerformClick()
                   End Sub)
+            Assert.DoesNotContain("STA-Datei ist nicht vorhanden!", Meldungen)
+            Assert.Contains(sta, DxfTests.Texte(ergebnis, "Verformung"))
             Assert.Equal(3, neck)
             Assert.Equal(2, ElementCapacity)
             Assert.Equal(1.5!, ElementResults(ElementLinks(2, 2), 2))
