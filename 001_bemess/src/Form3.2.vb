@@ -134,7 +134,7 @@ fehler:
         sapppath1_haupt = sAppPath1
         Dim inhalt As Integer
         inhalt = 0
-        datei = sapppath1_haupt & "dxf2fem.txt"
+        datei = sapppath1_haupt & "bemess.txt"
         Dim meinInfo As New System.IO.FileInfo(datei)
         Dim objWriter As New System.IO.StreamWriter(datei)
         meansstruktur = Text1.Text
@@ -394,7 +394,8 @@ lable1:
 
         cmd_parameter1 = "dxfmes.exe "
 
-        cmd_parameter1 = cmd_parameter1 & TextBox8.Text     'dxf-datei
+        ' The path is quoted, so blanks and the interpreter's special characters stay in it.
+        cmd_parameter1 = cmd_parameter1 & """" & TextBox8.Text & """"     'dxf-datei
 
         Dim myProcess As System.Diagnostics.Process = New System.Diagnostics.Process()
 
@@ -451,6 +452,8 @@ lable1:
 lable20:
         MsgBox("DXF-Datei kann mit kurzen Namen nicht eingeladen werden, es wird nochmals mit langen Namen versucht!")
 
+        ' Clears the error being handled, so that lable21 traps a failure of this attempt.
+        On Error GoTo -1
         On Error GoTo lable21
         If wert = 1 Then cmd_parameter1 = TextBox8.Text
         If wert = 2 Then cmd_parameter1 = Text4.Text
@@ -597,7 +600,8 @@ lable21:
         eds = GetShortPathname(e_file)
         e_file = eds 'e_file ist Name für kurzen pfad
 
-        cmd_parameter1 = "/K" & TextBox8.Text    'dxf-datei
+        ' The solver is started directly, not through cmd.exe, so it gets the quoted path alone.
+        cmd_parameter1 = """" & TextBox8.Text & """"    'dxf-datei
 
         Dim myProcess As System.Diagnostics.Process = New System.Diagnostics.Process()
 
@@ -624,8 +628,8 @@ lable21:
 		Dim dxfpath As String
 		Dim i As Integer
 		Dim letzte As Integer
-		dxf = " "
-		dxfpath = " "
+		dxf = TextBox8.Text
+		dxfpath = ""
 		letzte = Len(TextBox8.Text)
 		For i = letzte To 1 Step -1
 			If Mid(TextBox8.Text, i, 1) = "\" Or Mid(TextBox8.Text, i, 1) = System.IO.Path.DirectorySeparatorChar Then
@@ -634,8 +638,10 @@ lable21:
 				Exit For
 			End If
 		Next i
+		' A name without a separator stays whole; one too short for the cuts below changes nothing.
+		If Len(dxf) < 5 Then Exit Sub
 
-		' Assumes TextBox8 holds a path with a backslash and a three-letter extension. Example:
+		' Assumes TextBox8 holds a name with a three-letter extension. Example:
 		' "C:\cad\haus.dxf" gives dxfpath "C:\cad\" and dxf "haus.dxf", so Text1 becomes
 		' "C:\cad\haus.fem".
 		dxf = Mid(dxf, 1, Len(dxf) - 3) & "fem"
@@ -680,6 +686,8 @@ lable21:
 lable10:
         ' The jobfile must exist before meansoptxp.exe starts.
         Call jobfile()
+        ' Without the FEM file the jobfile holds only its first line, so the solver is not started.
+        If Dir(Text1.Text) = "" Then Exit Sub
         Dim shellobj As Process = Process.Start("meansoptxp.exe", "demo")
 
     End Sub

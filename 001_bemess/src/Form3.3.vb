@@ -32,6 +32,8 @@ Partial Public Class Form3
         End If
         Dim file As New System.IO.FileInfo(datei)
         Dim reader As New System.IO.StreamReader(datei)
+        ' Once the reader is open, an error jumps to fehler, which closes it.
+        On Error GoTo fehler
         Dim linz As String
         linz = reader.ReadLine()
         ' Only an exact "0" clears the box. Any other text checks it, including an empty line or
@@ -398,7 +400,7 @@ Partial Public Class Form3
         Form5.farben_converter()
         ' This default remains if reading the size line fails.
         textgroesse = 5
-        ' From here on an error jumps to fehler, which closes the reader. A file that ends early
+        ' An error still jumps to fehler, which closes the reader. A file that ends early
         ' does not raise an error, because ReadLine then returns Nothing. The remaining fields
         ' become empty and their Val results become 0.
         On Error GoTo fehler

@@ -66,7 +66,7 @@ Partial Public Class Form3
             Button18.Text = "Start FEM-Solver and create STA-File"
 
             Label4.Text = "DXF-Output-File:"
-            Label27.Text = "STEP 3"
+            Label7.Text = "STEP 3"
             Button8.Text = "Create DXF-File from Results"
 
             TabControl1.TabPages(0).Text = "Main Program"
@@ -204,6 +204,8 @@ Partial Public Class Form3
             ComboBox8.Items.Add("Bending Moment MXX")
             ComboBox8.Items.Add("Bending Moment MYY")
             ComboBox8.Items.Add("Bending Moment MXY")
+            ComboBox8.Items.Add("Shear Force QXZ")
+            ComboBox8.Items.Add("Shear Force QYZ")
 
             ' ComboBox11 lists the directions by position, so the X, Y, Z order is kept the same
             ' in both languages.

@@ -105,7 +105,7 @@ Private Sub InitializeComponent()
         '
         'PictureBox4
         '
-        Me.PictureBox4.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.PictureBox4.BackColor = System.Drawing.Color.LimeGreen
         Me.PictureBox4.Location = New System.Drawing.Point(118, 87)
         Me.PictureBox4.Name = "PictureBox4"
         Me.PictureBox4.Size = New System.Drawing.Size(33, 17)

@@ -42,10 +42,9 @@ Public Class Form5
                 RadioButton1.Checked = True
                 ' Only the swatch of the matched colour is recoloured, and it gets exactly the
                 ' colour farben_converter writes to Form3. The other swatches keep their designer
-                ' colours, and four of those differ from what is written back. Green's swatch is
-                ' 192,192,0 instead of LimeGreen, Light Blue's is 128,255,255 instead of
-                ' LightBlue, Cyan's is 128,128,255 instead of Cyan, and Gray's is Silver instead
-                ' of Gray.
+                ' colours, and three of those differ from what is written back. Light Blue's is
+                ' 128,255,255 instead of LightBlue, Cyan's is 128,128,255 instead of Cyan, and
+                ' Gray's is Silver instead of Gray.
                 PictureBox2.BackColor = Color.Red
             End If
             If Form3.Label13.Text = "Yellow" Then

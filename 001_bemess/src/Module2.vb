@@ -39,9 +39,9 @@ On Error GoTo fehler1
 
         ' Ten gray 28 by 28 images give 7840 pixels plus index 0 and the trailer, so Length is
         ' 7842, n becomes 7841 and (7841 - 1) / 784 = 10. For color, the trailer still holds 3*d
-        ' at this point, so this gives a third of the count, which the multiplication below
-        ' restores.
-        layer_zulaessig = (n - 1) / (layer_dimension ^ 2)
+        ' at this point, so nine times this gives the images of all three planes, which the
+        ' division below turns into the count.
+        layer_zulaessig = (n - 1) / (layer_dimension ^ 2) * IIf(layer_dimension > 64, 9, 1)
         If layer_zulaessig = 0 Then
             MsgBox("Read-Error in Binaer-Format")
             Exit Sub
@@ -54,7 +54,7 @@ On Error GoTo fehler1
         If layer_dimension > 64 Then
             layer_dimension = layer_dimension / 3
             color_modus = 1
-            layer_zulaessig = layer_zulaessig * 3
+            layer_zulaessig = layer_zulaessig / 3
         End If
         If color_modus = 0 Then
             For i As Double = 1 To layer_zulaessig * (layer_dimension ^ 2)
@@ -216,7 +216,7 @@ fehler1:
 
     ''' <summary>
     ''' Writes plane A as text, one line per image: the label, then d*d values with no spaces.
-    ''' Choosing the second filter entry sets color mode and goes on to save planes B and C.
+    ''' Choosing the color filter entry sets color mode and goes on to save planes B and C.
     ''' </summary>
     Sub csv_sichern()
         Dim sfd1 As New SaveFileDialog()
@@ -236,8 +236,10 @@ fehler1:
             Dim result As DialogResult = .ShowDialog()
             If result = DialogResult.Cancel Then Exit Sub
             datei_name = .FileName
+            ' The color entry stands second in gray mode and first in color mode.
+            Dim farbe_index As Integer = 2 - color_modus
             color_modus = 0
-            If .FilterIndex = 2 Then color_modus = 1
+            If .FilterIndex = farbe_index Then color_modus = 1
         End With
 
         Dim fi1 As New FileInfo(datei_name)

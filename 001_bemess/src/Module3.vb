@@ -43,10 +43,10 @@ Module Module3
         layer_dimension = data(ib - 1)
         ib = ib - 1
         ' Element 0 and the last element are not pixels, so the pixel count is the length minus 2.
-        ' Example: 10 gray layers of 28: length 7842, (7841 - 1) / 784 = 10. For colour, the first
-        ' pass divides by nine times the real area, and the colour branch below multiplies back by
-        ' three.
-        layer_zulaessig = System.Math.Round((ib - 1) / (layer_dimension ^ 2))
+        ' Example: 10 gray layers of 28: length 7842, (7841 - 1) / 784 = 10. For colour the tripled
+        ' side gives nine times the real area, so the count is multiplied by nine: the layers of
+        ' all three channels, which the colour branch below divides by three.
+        layer_zulaessig = System.Math.Round((ib - 1) / (layer_dimension ^ 2) * IIf(layer_dimension > 64, 9, 1))
 
         ' Round gives 0 when fewer than half a layer of pixels is present.
         If layer_zulaessig = 0 Then MsgBox("Read-Error in Binaer-Format") : Exit Sub
@@ -57,7 +57,7 @@ Module Module3
         If layer_dimension > 64 Then
             layer_dimension = System.Math.Round(layer_dimension / 3)
             color_modus = 1
-            layer_zulaessig = layer_zulaessig * 3
+            layer_zulaessig = layer_zulaessig / 3
         End If
 
         If color_modus = 0 Then
@@ -262,10 +262,11 @@ Module Module3
             Exit Sub
         End If
         datei_name = CD1.FileName
-        ' Colour mode is reset from the filter index picked. Index 2 sets colour mode and chains
-        ' into saving the B and C channels.
+        ' Colour mode is reset from the filter picked. The colour filter (index 2 in gray mode,
+        ' index 1 in colour mode) sets colour mode and chains into saving the B and C channels.
+        Dim farbe_index As Integer = 2 - color_modus
         color_modus = 0
-        If CD1.FilterIndex = 2 Then color_modus = 1
+        If CD1.FilterIndex = farbe_index Then color_modus = 1
         CD1 = Nothing
 
         Dim dateienvar As New FileInfo(datei_name)

@@ -156,10 +156,12 @@ L0:     sr.Close()
                 x4 = ElementResults(ii4, 1) : y4 = ElementResults(ii4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4
                 ym = (y1 + y2 + y3 + y4) / 4
-                If ymaxelm < ElementResults(gj, 1) Then ymaxelm = ElementResults(gj, 1)
-                If yminelm > ElementResults(gj, 1) Then yminelm = ElementResults(gj, 1)
-                If xminelm > ElementResults(gj, 2) Then xminelm = ElementResults(gj, 2)
-                If xmaxelm < ElementResults(gj, 2) Then xmaxelm = ElementResults(gj, 2)
+                ' The first corner's x goes to the y...elm names and its y to the x...elm names; the
+                ' extents and the zoom below read them so.
+                If ymaxelm < x1 Then ymaxelm = x1
+                If yminelm > x1 Then yminelm = x1
+                If xminelm > y1 Then xminelm = y1
+                If xmaxelm < y1 Then xmaxelm = y1
                 ' Example: corner values 10, 20, 30 and 40 give 25.
                 sigmam4 = (AbaValues(ii1, 4) + AbaValues(ii2, 4) + AbaValues(ii3, 4) + AbaValues(ii4, 4)) / 4
                 ' Bands are half-open: the lower bound is included and the upper excluded. A value
@@ -277,10 +279,12 @@ L0:     sr.Close()
                 x4 = ElementResults(ii4, 1) : y4 = ElementResults(ii4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4
                 ym = (y1 + y2 + y3 + y4) / 4
-                If ymaxelm < ElementResults(gj, 1) Then ymaxelm = ElementResults(gj, 1)
-                If yminelm > ElementResults(gj, 1) Then yminelm = ElementResults(gj, 1)
-                If xminelm > ElementResults(gj, 2) Then xminelm = ElementResults(gj, 2)
-                If xmaxelm < ElementResults(gj, 2) Then xmaxelm = ElementResults(gj, 2)
+                ' The first corner's x goes to the y...elm names and its y to the x...elm names; the
+                ' extents and the zoom below read them so.
+                If ymaxelm < x1 Then ymaxelm = x1
+                If yminelm > x1 Then yminelm = x1
+                If xminelm > y1 Then xminelm = y1
+                If xmaxelm < y1 Then xmaxelm = y1
                 sigmam4 = (AbaValues(ii1, 4) + AbaValues(ii2, 4) + AbaValues(ii3, 4) + AbaValues(ii4, 4)) / 4
                 ' Each triangle's value is the mean of its two edge nodes and the element mean.
                 ' Example: corners 10, 20, 30 and 40 give a mean of 25, and edge 1–2 gets (10 + 20
@@ -615,23 +619,22 @@ L0:     sr.Close()
                 End If
             Next gj
         Next gi
-        ' With CheckBox4 checked, the extents keep their ±1e7 start values and zoomfaktor keeps
-        ' whatever value it already has. The legend and the axes below are then placed from those
-        ' values.
+        ' The legend and the axes below are placed from these extents. With CheckBox4 checked,
+        ' zoomfaktor keeps the value the stress contour computed from the same extents.
+        For gh = 1 To neck
+            If xbspmin < ElementResults(gh, 1) Then xbspmin = ElementResults(gh, 1)
+            If xbspmax > ElementResults(gh, 1) Then xbspmax = ElementResults(gh, 1)
+            If ybspmin < ElementResults(gh, 2) Then ybspmin = ElementResults(gh, 2)
+            If ybspmax > ElementResults(gh, 2) Then ybspmax = ElementResults(gh, 2)
+
+            If xbspmin < ElementValues(gh, 1) Then xbspmin = ElementValues(gh, 1)
+            If xbspmax > ElementValues(gh, 1) Then xbspmax = ElementValues(gh, 1)
+            If ybspmin < ElementValues(gh, 2) Then ybspmin = ElementValues(gh, 2)
+            If ybspmax > ElementValues(gh, 2) Then ybspmax = ElementValues(gh, 2)
+
+
+        Next gh
         If Form3.CheckBox4.Checked = False Then
-            For gh = 1 To neck
-                If xbspmin < ElementResults(gh, 1) Then xbspmin = ElementResults(gh, 1)
-                If xbspmax > ElementResults(gh, 1) Then xbspmax = ElementResults(gh, 1)
-                If ybspmin < ElementResults(gh, 2) Then ybspmin = ElementResults(gh, 2)
-                If ybspmax > ElementResults(gh, 2) Then ybspmax = ElementResults(gh, 2)
-
-                If xbspmin < ElementValues(gh, 1) Then xbspmin = ElementValues(gh, 1)
-                If xbspmax > ElementValues(gh, 1) Then xbspmax = ElementValues(gh, 1)
-                If ybspmin < ElementValues(gh, 2) Then ybspmin = ElementValues(gh, 2)
-                If ybspmax > ElementValues(gh, 2) Then ybspmax = ElementValues(gh, 2)
-
-
-            Next gh
             If xbspmin > ybspmin Then zoomfaktor = Math.Abs((xbspmin - xbspmax) / 100) Else zoomfaktor = Math.Abs((ybspmin - ybspmax) / 100)
             zoomfaktor = zoomfaktor / 5.5
         End If

@@ -147,6 +147,8 @@ Public Class DxfTests
         Assert.NotEmpty(Auf(e, "LINE", "Knotenspannung"))
         Assert.Contains("-0.60", Texte(dxf, "Verformung mit Knotenwerten"))
         Assert.NotEmpty(Auf(e, "LINE", "Verformung"))
+        ' With the stress contour on as well, the legend and the axes still stand beside the model.
+        Assert.True(Auf(e, "LINE", "Verformung").All(Function(l) Math.Abs(Val(l("10"))) < 100 And Math.Abs(Val(l("20"))) < 100))
         Assert.Equal({"7.00N"}, Texte(dxf, "Auflagerkraefte in Y-Richtung"))
         Assert.Empty(Texte(dxf, "Auflagerkraefte in X-Richtung"))
     End Sub

@@ -7,6 +7,8 @@ Imports bemess
 ''' </summary>
 Module Helpers
     Public Meldungen As New List(Of String)
+    ' The files that the next file dialogs choose, in order.
+    Public Dateiwahl As New Queue(Of String)
 
     ' The runner runs in the tests' folder (test.sh), so this is the program folder, ending with a
     ' separator as the program expects.
@@ -41,6 +43,12 @@ Module Helpers
                 Dim feld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Meldungen.Add(CStr(feld.GetValue(f)))
                 f.Close()
+            ElseIf f.GetType().Name = "DialogForm" AndAlso Dateiwahl.Count > 0 Then
+                ' A file dialog: the next file goes into its name box, and its Open/Save button is clicked.
+                Dim privat = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                Dim dialog As Object = f.GetType().GetField("owner", privat).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", privat).GetValue(dialog), ComboBox).Text = Dateiwahl.Dequeue()
+                CType(GetType(FileDialog).GetField("openSaveButton", privat).GetValue(dialog), Button).PerformClick()
             End If
         Next
     End Sub

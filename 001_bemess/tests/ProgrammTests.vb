@@ -36,7 +36,20 @@ Public Class ProgrammTests
                   f.TextBox1.Text = "/nicht/cad"
                   f.Button3.PerformClick()
                   Assert.Equal({"Der Pfad für das CAD-System ist fehlerhaft : /nicht/cad"}, Meldungen)
+                  ' A name that no start takes: the CAD system is then started without a file.
+                  f.TextBox1.Text = Stubs & "cad-system"
+                  f.TextBox8.Text = DxfTests.Datei("an""fang.dxf", "0", "EOF")
+                  File.Delete(Programmordner & "stubs.log")
+                  f.Button3.PerformClick()
+                  Assert.True(WartenAuf(Programmordner & "stubs.log"))
+                  Assert.Equal("CAD-System kann mit der DXF-Datei zusammen nicht eingeladen werden!", Meldungen.Last())
+                  Assert.Equal({"cad-system: "}, File.ReadAllLines(Programmordner & "stubs.log"))
                   f.TextBox4.Text = Stubs & "fem-system"
+                  f.TextBox8.Text = "/daten/haus.dxf"
+                  File.Delete(Programmordner & "stubs.log")
+                  f.Button4.PerformClick()
+                  Assert.True(WartenAuf(Programmordner & "stubs.log"))
+                  Assert.Equal({"fem-system: /daten/haus.dxf"}, File.ReadAllLines(Programmordner & "stubs.log"))
                   f.pfad_datei_erzeugen()
               End Sub)
         Try
@@ -48,17 +61,22 @@ Public Class ProgrammTests
 
     <Fact>
     Public Sub Schritt_1_2_und_3_ueber_die_Stand_ins_mit_den_generierten_Namen()
-        Dim dxf As String = DxfTests.Datei("zeichnung.dxf", "0", "SECTION", "2", "ENTITIES",
+        Dim dxf As String = DxfTests.Datei("eine zeichnung.dxf", "0", "SECTION", "2", "ENTITIES",
                                            "0", "LINE", "8", "0", "10", "0", "20", "0", "30", "0", "11", "2", "21", "0", "31", "0",
                                            "0", "LINE", "8", "0", "10", "2", "20", "0", "30", "0", "11", "2", "21", "1.5", "31", "0",
                                            "0", "ENDSEC", "0", "EOF")
         Dim fem As String = Path.ChangeExtension(dxf, "fem")
         Dim sta As String = Path.ChangeExtension(dxf, "STA")
-        Dim ergebnis As String = DxfTests.Datei("zeichnunb.dxf")
-        File.Delete(fem) : File.Delete(sta) : File.Delete(ergebnis)
+        Dim ergebnis As String = DxfTests.Datei("eine zeichnunb.dxf")
+        File.Delete(fem) : File.Delete(sta) : File.Delete(ergebnis) : File.Delete(Programmordner & "stubs.log")
         Try
             AufUi(Sub()
                       Dim f As Form3 = Hauptfenster()
+                      f.TextBox8.Text = ""
+                      f.Button17.PerformClick()
+                      f.TextBox8.Text = "haus.dxf"
+                      f.Button17.PerformClick()
+                      Assert.Equal({"haus.fem", "haus.STA", "haub.dxf"}, {f.Text1.Text, f.Text2.Text, f.Text4.Text})
                       f.TextBox8.Text = dxf
                       f.Text1.Text = "/nicht/da.fem"
                       f.Button18.PerformClick()
@@ -82,6 +100,8 @@ Public Class ProgrammTests
             Next
             Assert.Equal({"KPD", fem, sta}, File.ReadAllLines(Programmordner & "jobfile").Take(3))
             Assert.Equal("3 0", File.ReadAllLines(sta)(0))
+            ' The solver started once: not for the missing FEM file.
+            Assert.Equal({"meansoptxp: demo"}, File.ReadAllLines(Programmordner & "stubs.log").Where(Function(z) z.StartsWith("meansoptxp")))
         Finally
             File.Copy(Programmordner & "../../../src/pfade.dat", Programmordner & "pfade.dat", True)
             File.Delete(Programmordner & "jobfile")
@@ -89,4 +109,20 @@ Public Class ProgrammTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Bemess_txt_wird_ohne_Datei_geschrieben_und_dann_gelesen()
+        File.Delete(Programmordner & "bemess.txt")
+        Try
+            AufUi(Sub()
+                      Dim f As Form3 = Hauptfenster()
+                      f.Text1.Text = "/daten/haus.fem"
+                      f.bemess_einladen()
+                      f.Text1.Text = "/daten/anders.fem"
+                      f.bemess_einladen()
+                      Assert.Equal("/daten/haus.fem", f.Text1.Text)
+                  End Sub)
+        Finally
+            File.Delete(Programmordner & "bemess.txt")
+        End Try
+    End Sub
 End Class

@@ -16,6 +16,8 @@ Public Class StartTests
                       Assert.Equal("/daten/a.dxf", f.TextBox17.Text)
                       Assert.Equal("Quit", f.Button1.Text)
                       Assert.Equal("Main Program", f.TabControl1.TabPages(0).Text)
+                      Assert.Equal(14, f.ComboBox8.Items.Count)
+                      Assert.Equal("Shear Force QYZ", f.ComboBox8.Items(13))
                   End Sub)
         Finally
             Schreiben("pfade.dat", alt)
