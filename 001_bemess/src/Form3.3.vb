@@ -400,10 +400,8 @@ Partial Public Class Form3
         Form5.farben_converter()
         ' This default remains if reading the size line fails.
         textgroesse = 5
-        ' An error still jumps to fehler, which closes the reader. A file that ends early
-        ' does not raise an error, because ReadLine then returns Nothing. The remaining fields
-        ' become empty and their Val results become 0.
-        On Error GoTo fehler
+        ' A file that ends early does not raise an error, because ReadLine then returns Nothing.
+        ' The remaining fields become empty and their Val results become 0.
         Me.TextBox2.Text = reader.ReadLine() 'textgroesse
         ' Val returns 0 for empty or non-numeric text and keeps a leading number. For example,
         ' "12pt" gives 12.
