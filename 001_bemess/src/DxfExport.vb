@@ -58,12 +58,12 @@ Module DxfExport
         End If
         numerierungen_ausgeben(sw1)
         If kontroll_ausdruck = 1 Then MsgBox("fertig nach kanten,rand,bela und numerierung")
-        ' This keeps columns 1 and 2 of ElementResults as they are before the block below adds
-        ' scaled AbaValues to them.
-        ReDim ElementValues(0 To neck, 0 To 2)
+        ' This keeps columns 1 and 2 of NodeCoordinates as they are before the block below adds
+        ' scaled NodeValues to them.
+        ReDim UndeformedCoordinates(0 To neck, 0 To 2)
         For ii = 1 To neck
-            ElementValues(ii, 1) = ElementResults(ii, 1)
-            ElementValues(ii, 2) = ElementResults(ii, 2)
+            UndeformedCoordinates(ii, 1) = NodeCoordinates(ii, 1)
+            UndeformedCoordinates(ii, 2) = NodeCoordinates(ii, 2)
         Next ii
         bildschirmkoordinaten_screenxy_einlesen(2)
         If wert_1 = 0 Then Form3.ProgressBar1.Value = 70
@@ -75,18 +75,18 @@ Module DxfExport
         ' skipped. Supports and loads were then already written above when sta_nicht_starten is 1.
         If bildschirmkoordinaten = 10 Or sta_nicht_starten = 1 Then GoTo L0
 
-        If NodeLinks(1, 1) = 2 Then
+        If GroupTypes(1, 1) = 2 Then
             If bildschirmkoordinaten = 0 Then
                 Dim multi As Single = 1.0#
                 multi = Val(Form3.TextBox3.Text)
                 ' Val returns 0 for an empty or non-numeric box, so the factor falls back to 1.
                 If multi = 0 Then multi = 1.0#
                 For iiii = 1 To neck
-                    ' Example: x = 2.0, AbaValues = 0.001 and multi = 100 give 2.1. Everything
-                    ' drawn from ElementResults after this point uses the shifted positions.
-                    ElementResults(iiii, 1) = ElementResults(iiii, 1) + AbaValues(iiii, 1) * multi
-                    ElementResults(iiii, 2) = ElementResults(iiii, 2) + AbaValues(iiii, 2) * multi
-                    ElementResults(iiii, 3) = ElementResults(iiii, 3) + AbaValues(iiii, 3) * multi
+                    ' Example: x = 2.0, NodeValues = 0.001 and multi = 100 give 2.1. Everything
+                    ' drawn from NodeCoordinates after this point uses the shifted positions.
+                    NodeCoordinates(iiii, 1) = NodeCoordinates(iiii, 1) + NodeValues(iiii, 1) * multi
+                    NodeCoordinates(iiii, 2) = NodeCoordinates(iiii, 2) + NodeValues(iiii, 2) * multi
+                    NodeCoordinates(iiii, 3) = NodeCoordinates(iiii, 3) + NodeValues(iiii, 3) * multi
                 Next iiii
             End If
         End If
@@ -104,16 +104,16 @@ Module DxfExport
 
             For ir = 1 To nrand
 
-                l9 = NodeResults(ir, 1)
-                aa = ElementResults(l9, 1)
-                bb = ElementResults(l9, 2)
+                l9 = SupportValues(ir, 1)
+                aa = NodeCoordinates(l9, 1)
+                bb = NodeCoordinates(l9, 2)
                 ' The chosen component nver is compared with the stored direction code before the
                 ' 45 degree remapping below.
-                If nver = NodeResults(ir, 2) Then
-                    f1 = String.Format(" {0:0.00}", NodeResults(ir, 3)) + einh
-                    k9 = NodeResults(ir, 2)
+                If nver = SupportValues(ir, 2) Then
+                    f1 = String.Format(" {0:0.00}", SupportValues(ir, 3)) + einh
+                    k9 = SupportValues(ir, 2)
 
-                    If NodeLinks(1, 1) = 3 And NodeLinks(1, 3) < 70 Then
+                    If GroupTypes(1, 1) = 3 And GroupTypes(1, 3) < 70 Then
                         ' This is a single-line If/Else If chain, so only the first matching test
                         ' runs. 1 becomes 3 and is not then turned into 2. Split into separate If
                         ' lines, the codes would cascade.
@@ -136,9 +136,9 @@ Module DxfExport
             Dim ax, ay As Single
             Dim stz As String
             For inode = 1 To neck
-                ax = ElementResults(inode, 1)
-                ay = ElementResults(inode, 2)
-                stz = String.Format(" {0:0.00}", AbaValues(inode, 4))
+                ax = NodeCoordinates(inode, 1)
+                ay = NodeCoordinates(inode, 2)
+                stz = String.Format(" {0:0.00}", NodeValues(inode, 4))
                 dxf_text_speichern(ax, ay, 5, 0, stz, 20, sw1)
             Next inode
 
@@ -153,7 +153,7 @@ Module DxfExport
         ' component.
         If bildschirmkoordinaten = 0 Then
             For inode = 1 To neck
-                AbaValues(inode, 4) = AbaValues(inode, nver)
+                NodeValues(inode, 4) = NodeValues(inode, nver)
             Next inode
         Else : GoTo L0
         End If
@@ -163,9 +163,9 @@ Module DxfExport
             Dim ax, ay As Single
             Dim stz As String
             For inode = 1 To neck
-                ax = ElementResults(inode, 1)
-                ay = ElementResults(inode, 2)
-                stz = String.Format(" {0:0.00}", AbaValues(inode, 4))
+                ax = NodeCoordinates(inode, 1)
+                ay = NodeCoordinates(inode, 2)
+                stz = String.Format(" {0:0.00}", NodeValues(inode, 4))
                 dxf_text_speichern(ax, ay, 5, 0, stz, 21, sw1)
             Next inode
 
@@ -211,36 +211,36 @@ L0:
         For nr_text1 = 1 To neck
             f1 = Str(nr_text1)
 
-            x_koord = ElementResults(nr_text1, 1)
-            y_koord = ElementResults(nr_text1, 2)
+            x_koord = NodeCoordinates(nr_text1, 1)
+            y_koord = NodeCoordinates(nr_text1, 2)
             dxf_text_speichern(x_koord, y_koord, xx, yy, f1, 11, datei_sichern)
         Next nr_text1
 
         xx = 0.15 * zoom1
         For nr_text2 = 1 To ElementCapacity
-            GroupCount = LoadEntries(nr_text2)
+            GroupNumber = ElementGroups(nr_text2)
             Dim ele1, ele2, ele3, ele4 As Integer
-            ele1 = ElementLinks(nr_text2, 1)
-            ele2 = ElementLinks(nr_text2, 2)
-            ele3 = ElementLinks(nr_text2, 3)
-            ele4 = ElementLinks(nr_text2, 4)
+            ele1 = ElementNodes(nr_text2, 1)
+            ele2 = ElementNodes(nr_text2, 2)
+            ele3 = ElementNodes(nr_text2, 3)
+            ele4 = ElementNodes(nr_text2, 4)
             ' Corners are taken from nodes 1, 3, 5 and 7 for elements with more than four nodes.
-            If NodeLinks(GroupCount, 2) > 4 Then '9-knoten Element
-                ele1 = ElementLinks(nr_text2, 1)
-                ele2 = ElementLinks(nr_text2, 3)
-                ele3 = ElementLinks(nr_text2, 5)
-                ele4 = ElementLinks(nr_text2, 7)
+            If GroupTypes(GroupNumber, 2) > 4 Then '9-knoten Element
+                ele1 = ElementNodes(nr_text2, 1)
+                ele2 = ElementNodes(nr_text2, 3)
+                ele3 = ElementNodes(nr_text2, 5)
+                ele4 = ElementNodes(nr_text2, 7)
             End If
 
             Dim x1, x2, x3, x4, y1, y2, y3, y4 As Single
-            x1 = ElementResults(ele1, 1)
-            y1 = ElementResults(ele1, 2)
-            x2 = ElementResults(ele2, 1)
-            y2 = ElementResults(ele2, 2)
-            x3 = ElementResults(ele3, 1)
-            y3 = ElementResults(ele3, 2)
-            x4 = ElementResults(ele4, 1)
-            y4 = ElementResults(ele4, 2)
+            x1 = NodeCoordinates(ele1, 1)
+            y1 = NodeCoordinates(ele1, 2)
+            x2 = NodeCoordinates(ele2, 1)
+            y2 = NodeCoordinates(ele2, 2)
+            x3 = NodeCoordinates(ele3, 1)
+            y3 = NodeCoordinates(ele3, 2)
+            x4 = NodeCoordinates(ele4, 1)
+            y4 = NodeCoordinates(ele4, 2)
             Dim x_elem_mitte, y_elem_mitte As Single
             ' The element number goes at the mean of the four corners. Example: (0,0), (2,0),
             ' (2,1) and (0,1) give (1, 0.5).
@@ -255,11 +255,11 @@ L0:
         yy = 0
 
         For nn = 1 To neck
-            AbaValues(nn, 4) = ElementResults(nn, 1)
+            NodeValues(nn, 4) = NodeCoordinates(nn, 1)
             ' The sign of the x coordinate decides whether the column-1 value adds to vz_min or to
             ' vz_max. An x of exactly 0 adds to neither.
-            If AbaValues(nn, 4) < 0 Then vz_min(nn) = vz_min(nn) + AbaValues(nn, 1)
-            If AbaValues(nn, 4) > 0 Then vz_max(nn) = vz_max(nn) + AbaValues(nn, 1)
+            If NodeValues(nn, 4) < 0 Then vz_min(nn) = vz_min(nn) + NodeValues(nn, 1)
+            If NodeValues(nn, 4) > 0 Then vz_max(nn) = vz_max(nn) + NodeValues(nn, 1)
         Next nn
 
         For ip = 1 To neck
@@ -276,8 +276,8 @@ L0:
             For i = 1 To ll1
                 If Mid(f1, i, 1) = "," Then Mid(f1, i, 1) = "."
             Next i
-            x_koord = ElementResults(ip, 1)
-            y_koord = ElementResults(ip, 2)
+            x_koord = NodeCoordinates(ip, 1)
+            y_koord = NodeCoordinates(ip, 2)
             dxf_text_speichern(x_koord, y_koord, xx, yy, f1, 14, datei_sichern)
 
 
@@ -316,7 +316,7 @@ L0:
         Dim ele3 As Integer = 3
         Dim ele4 As Integer = 4
 
-        If NodeLinks(1, 2) > 4 And NodeLinks(1, 3) < 70 Then 'hier die Schnittpunkt der Kanten im Winkel von 45 Grad
+        If GroupTypes(1, 2) > 4 And GroupTypes(1, 3) < 70 Then 'hier die Schnittpunkt der Kanten im Winkel von 45 Grad
             ele1 = 1
             ele2 = 3
             ele3 = 5
@@ -325,26 +325,26 @@ L0:
         Dim f1 As String
         ' For load type 3, each loaded element is marked with its two corner diagonals, corner 1
         ' to 3 and corner 2 to 4, on the load case layer.
-        If LayerIndex(ilast, 2) = 3 And NodeLinks(1, 3) < 70 Then 'hier erfolgt die Ausgabe der Linienlast / Kantenlast
-            For z1 = 1 To LayerIndex(ilast, 1)
+        If LoadCaseInfo(ilast, 2) = 3 And GroupTypes(1, 3) < 70 Then 'hier erfolgt die Ausgabe der Linienlast / Kantenlast
+            For z1 = 1 To LoadCaseInfo(ilast, 1)
 
-                k = LayerResults(z1, 1, ilast)
-                s = LayerResults(z1, 1, ilast)
+                k = LoadValues(z1, 1, ilast)
+                s = LoadValues(z1, 1, ilast)
 
                 Dim x1, x2, x3, x4 As Integer
-                x1 = ElementLinks(k, ele1)
+                x1 = ElementNodes(k, ele1)
 
-                x2 = ElementLinks(k, ele2)
-                x3 = ElementLinks(k, ele3)
-                x4 = ElementLinks(k, ele4)
-                sx1 = ElementResults(x1, 1)
-                sy1 = ElementResults(x1, 2)
-                sx2 = ElementResults(x2, 1)
-                sy2 = ElementResults(x2, 2)
-                sx3 = ElementResults(x3, 1)
-                sy3 = ElementResults(x3, 2)
-                sx4 = ElementResults(x4, 1)
-                sy4 = ElementResults(x4, 2)
+                x2 = ElementNodes(k, ele2)
+                x3 = ElementNodes(k, ele3)
+                x4 = ElementNodes(k, ele4)
+                sx1 = NodeCoordinates(x1, 1)
+                sy1 = NodeCoordinates(x1, 2)
+                sx2 = NodeCoordinates(x2, 1)
+                sy2 = NodeCoordinates(x2, 2)
+                sx3 = NodeCoordinates(x3, 1)
+                sy3 = NodeCoordinates(x3, 2)
+                sx4 = NodeCoordinates(x4, 1)
+                sy4 = NodeCoordinates(x4, 2)
 
                 dxf_linie_speichern(sx1, sy1, sx3, sy3, 17, 1, datei_sichern)
                 dxf_linie_speichern(sx2, sy2, sx4, sy4, 17, 1, datei_sichern)
@@ -359,18 +359,18 @@ L0:
             If Form3.ComboBox12.Text = "keine Einheiten" Then einh = ""
             If Form3.ComboBox12.Text = "no Unit" Then einh = ""
 
-            If LayerIndex(ilast, 2) = 1 Then 'hier werden die Einzellasten ausgegeben
-                For z1 = 1 To LayerIndex(ilast, 1)
+            If LoadCaseInfo(ilast, 2) = 1 Then 'hier werden die Einzellasten ausgegeben
+                For z1 = 1 To LoadCaseInfo(ilast, 1)
 
-                    k = LayerResults(z1, 1, ilast)
+                    k = LoadValues(z1, 1, ilast)
 
                     Dim x1 As Integer
                     ' Abs makes a negative direction code draw the same as a positive one.
-                    x1 = Math.Abs(LayerResults(z1, 2, ilast))
-                    sx1 = ElementResults(k, 1)
-                    sy1 = ElementResults(k, 2)
+                    x1 = Math.Abs(LoadValues(z1, 2, ilast))
+                    sx1 = NodeCoordinates(k, 1)
+                    sy1 = NodeCoordinates(k, 2)
 
-                    If NodeLinks(1, 1) = 3 And NodeLinks(1, 3) < 70 Then
+                    If GroupTypes(1, 1) = 3 And GroupTypes(1, 3) < 70 Then
                         If x1 = 1 Then x1 = 3 Else If x1 = 2 Then x1 = 1 Else If x1 = 3 Then x1 = 2 'hier werden die Komponenten im Vergleich zu den Schnitten im Winkel um 45 Grad gedreht
                     End If
                     ' Direction 3 is drawn as a diamond with half-width 4 * zoomfaktor around the
@@ -391,7 +391,7 @@ L0:
                         dxf_linie_speichern(x22, y22, x33, y33, 17, 1, datei_sichern)
                         dxf_linie_speichern(x33, y33, x44, y44, 17, 1, datei_sichern)
                         dxf_linie_speichern(x44, y44, x11, y11, 17, 1, datei_sichern)
-                        f1 = String.Format(" {0:0.00}", LayerResults(z1, 3, ilast))
+                        f1 = String.Format(" {0:0.00}", LoadValues(z1, 3, ilast))
                         f1 = f1 + einh
                         dxf_text_speichern(sx1, sy1, 0.5, 0, f1, 17, datei_sichern)
 
@@ -403,7 +403,7 @@ L0:
                         ' +x side, so the arrow points in -x. A value of exactly 0 draws no arrow.
                         ' Example: zoomfaktor 0.02 gives a shaft of 0.4 and a head 0.12 long and
                         ' 0.12 wide.
-                        If LayerResults(z1, 3, ilast) < 0 Then
+                        If LoadValues(z1, 3, ilast) < 0 Then
                             'erste Linie:
                             dxf_linie_speichern(sx1, sy1, sx1 + 20 * zoomfaktor, sy1, 17, 1, datei_sichern)
                             Dim x11 As Single
@@ -414,11 +414,11 @@ L0:
                             dxf_linie_speichern(x11, y11, x11, y22, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x11, y11, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x11, y22, 17, 1, datei_sichern)
-                            f1 = String.Format(" {0:0.00}", LayerResults(z1, 3, ilast))
+                            f1 = String.Format(" {0:0.00}", LoadValues(z1, 3, ilast))
                             f1 = f1 + einh
                             dxf_text_speichern(sx1 + 20 * zoomfaktor, sy1, 0.5, 0, f1, 17, datei_sichern)
                         End If
-                        If LayerResults(z1, 3, ilast) > 0 Then
+                        If LoadValues(z1, 3, ilast) > 0 Then
                             'erste Linie:
                             dxf_linie_speichern(sx1, sy1, sx1 - 20 * zoomfaktor, sy1, 17, 1, datei_sichern)
                             Dim x11 As Single
@@ -429,7 +429,7 @@ L0:
                             dxf_linie_speichern(x11, y11, x11, y22, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x11, y11, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x11, y22, 17, 1, datei_sichern)
-                            f1 = String.Format(" {0:0.00}", LayerResults(z1, 3, ilast))
+                            f1 = String.Format(" {0:0.00}", LoadValues(z1, 3, ilast))
                             f1 = f1 + einh
                             dxf_text_speichern(sx1 + 5 * zoomfaktor, sy1, 0.5, 0, f1, 17, datei_sichern)
                         End If
@@ -437,7 +437,7 @@ L0:
                     'In y-Richtung
                     If x1 = 2 Then
 
-                        If LayerResults(z1, 3, ilast) < 0 Then
+                        If LoadValues(z1, 3, ilast) < 0 Then
                             'erste Linie:
                             dxf_linie_speichern(sx1, sy1, sx1, sy1 + 20 * zoomfaktor, 17, 1, datei_sichern)
                             Dim x11, x22 As Single
@@ -448,11 +448,11 @@ L0:
                             dxf_linie_speichern(x11, y11, x22, y11, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x11, y11, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x22, y11, 17, 1, datei_sichern)
-                            f1 = String.Format(" {0:0.00}", LayerResults(z1, 3, ilast))
+                            f1 = String.Format(" {0:0.00}", LoadValues(z1, 3, ilast))
                             f1 = f1 + einh
                             dxf_text_speichern(sx1, sy1 + 20 * zoomfaktor, 0.5, 0, f1, 17, datei_sichern)
                         End If
-                        If LayerResults(z1, 3, ilast) > 0 Then
+                        If LoadValues(z1, 3, ilast) > 0 Then
                             'erste Linie:
                             dxf_linie_speichern(sx1, sy1, sx1, sy1 - 20 * zoomfaktor, 17, 1, datei_sichern)
                             Dim x11, x22 As Single
@@ -463,7 +463,7 @@ L0:
                             dxf_linie_speichern(x11, y11, x22, y11, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x11, y11, 17, 1, datei_sichern)
                             dxf_linie_speichern(sx1, sy1, x22, y11, 17, 1, datei_sichern)
-                            f1 = String.Format(" {0:0.00}", LayerResults(z1, 3, ilast))
+                            f1 = String.Format(" {0:0.00}", LoadValues(z1, 3, ilast))
                             f1 = f1 + einh
                             dxf_text_speichern(sx1, sy1 - 25 * zoomfaktor, 0.5, 0, f1, 17, datei_sichern)
                         End If
@@ -503,13 +503,13 @@ L0:
 
         For iT9 = 1 To nrand
 
-            k = NodeResults(iT9, 1)
-            s = NodeResults(iT9, 2)
+            k = SupportValues(iT9, 1)
+            s = SupportValues(iT9, 2)
 
-            x1 = ElementResults(k, 1)
+            x1 = NodeCoordinates(k, 1)
 
-            y1 = ElementResults(k, 2)
-            If NodeLinks(1, 1) = 3 And NodeLinks(1, 3) < 70 Then
+            y1 = NodeCoordinates(k, 2)
+            If GroupTypes(1, 1) = 3 And GroupTypes(1, 3) < 70 Then
                 ' The same single-line chain as for the reactions: only the first matching branch
                 ' changes s.
                 If s = 1 Then s = 3 Else If s = 2 Then s = 1 Else If s = 3 Then s = 2 'hier werden die Komponenten im Vergleich zu den Schnitten im Winkel um 45 Grad gedreht
@@ -590,35 +590,35 @@ L0:
 
 
         For k = 1 To ElementCapacity
-            GroupCount = LoadEntries(k)
+            GroupNumber = ElementGroups(k)
             wert = 8
-            x1 = ElementLinks(k, 1)
-            x2 = ElementLinks(k, 2)
-            x3 = ElementLinks(k, 3)
-            x4 = ElementLinks(k, 4)
+            x1 = ElementNodes(k, 1)
+            x2 = ElementNodes(k, 2)
+            x3 = ElementNodes(k, 3)
+            x4 = ElementNodes(k, 4)
             ' Elements with more than four nodes take nodes 1, 3, 5 and 7 as the corners for
             ' drawing.
-            If NodeLinks(GroupCount, 2) > 4 And NodeLinks(1, 3) < 70 Then '9-knoten Element
-                x1 = ElementLinks(k, 1)
-                x2 = ElementLinks(k, 3)
-                x3 = ElementLinks(k, 5)
-                x4 = ElementLinks(k, 7)
+            If GroupTypes(GroupNumber, 2) > 4 And GroupTypes(1, 3) < 70 Then '9-knoten Element
+                x1 = ElementNodes(k, 1)
+                x2 = ElementNodes(k, 3)
+                x3 = ElementNodes(k, 5)
+                x4 = ElementNodes(k, 7)
             End If
             ' Below 20, nodes 3 and 4 are set to nodes 2 and 1. The four edges then collapse onto
             ' the segment from node 1 to node 2: it is drawn twice, plus two zero-length lines.
-            If NodeLinks(1, 3) < 20 Then
+            If GroupTypes(1, 3) < 20 Then
                 x3 = x2
                 x4 = x1
             End If
 
-            sx1 = ElementResults(x1, 1)
-            sy1 = ElementResults(x1, 2)
-            sx2 = ElementResults(x2, 1)
-            sy2 = ElementResults(x2, 2)
-            sx3 = ElementResults(x3, 1)
-            sy3 = ElementResults(x3, 2)
-            sx4 = ElementResults(x4, 1)
-            sy4 = ElementResults(x4, 2)
+            sx1 = NodeCoordinates(x1, 1)
+            sy1 = NodeCoordinates(x1, 2)
+            sx2 = NodeCoordinates(x2, 1)
+            sy2 = NodeCoordinates(x2, 2)
+            sx3 = NodeCoordinates(x3, 1)
+            sy3 = NodeCoordinates(x3, 2)
+            sx4 = NodeCoordinates(x4, 1)
+            sy4 = NodeCoordinates(x4, 2)
             Dim x_elem_mitte, y_elem_mitte As Single
             x_elem_mitte = (sx1 + sx2 + sx3 + sx4) / 4
             y_elem_mitte = (sy1 + sy2 + sy3 + sy4) / 4
@@ -630,11 +630,11 @@ L0:
 
         Next k
         For ipp = 1 To neck
-            If xmax_neu < ElementResults(ipp, 1) Then xmax_neu = ElementResults(ipp, 1)
-            If xmin_neu > ElementResults(ipp, 1) Then xmin_neu = ElementResults(ipp, 1)
+            If xmax_neu < NodeCoordinates(ipp, 1) Then xmax_neu = NodeCoordinates(ipp, 1)
+            If xmin_neu > NodeCoordinates(ipp, 1) Then xmin_neu = NodeCoordinates(ipp, 1)
 
-            If ymax_neu < ElementResults(ipp, 2) Then ymax_neu = ElementResults(ipp, 2)
-            If ymin_neu > ElementResults(ipp, 2) Then ymin_neu = ElementResults(ipp, 2)
+            If ymax_neu < NodeCoordinates(ipp, 2) Then ymax_neu = NodeCoordinates(ipp, 2)
+            If ymin_neu > NodeCoordinates(ipp, 2) Then ymin_neu = NodeCoordinates(ipp, 2)
 
         Next ipp
         ' The axis is picked by comparing the two maximum coordinates, and that axis's span is
@@ -652,10 +652,10 @@ L0:
         ymax_neu = -xmin_neu
 
         For ipp = 1 To neck
-            If xmax_neu < ElementResults(ipp, 1) Then xmax_neu = ElementResults(ipp, 1)
-            If xmin_neu > ElementResults(ipp, 1) Then xmin_neu = ElementResults(ipp, 1)
-            If ymax_neu < ElementResults(ipp, 2) Then ymax_neu = ElementResults(ipp, 2)
-            If ymin_neu > ElementResults(ipp, 2) Then ymin_neu = ElementResults(ipp, 2)
+            If xmax_neu < NodeCoordinates(ipp, 1) Then xmax_neu = NodeCoordinates(ipp, 1)
+            If xmin_neu > NodeCoordinates(ipp, 1) Then xmin_neu = NodeCoordinates(ipp, 1)
+            If ymax_neu < NodeCoordinates(ipp, 2) Then ymax_neu = NodeCoordinates(ipp, 2)
+            If ymin_neu > NodeCoordinates(ipp, 2) Then ymin_neu = NodeCoordinates(ipp, 2)
         Next ipp
         If xmax_neu > ymax_neu Then zoomfaktor = Math.Abs((xmax_neu - xmin_neu) / 100) Else zoomfaktor = Math.Abs((ymax_neu - ymin_neu) / 100)
         zoomfaktor = zoomfaktor / 5.5
@@ -711,12 +711,12 @@ L0:
         Dim x1, x2 As Integer
         ' Each edge-model entry links two node numbers, and each becomes one LINE on layer 18.
         For ikka = 1 To nelka
-            x1 = ElementLinksKa(ikka, 1)
-            x2 = ElementLinksKa(ikka, 2)
-            sx1 = ElementResults(x1, 1)
-            sy1 = ElementResults(x1, 2)
-            sx2 = ElementResults(x2, 1)
-            sy2 = ElementResults(x2, 2)
+            x1 = EdgeLines(ikka, 1)
+            x2 = EdgeLines(ikka, 2)
+            sx1 = NodeCoordinates(x1, 1)
+            sy1 = NodeCoordinates(x1, 2)
+            sx2 = NodeCoordinates(x2, 1)
+            sy2 = NodeCoordinates(x2, 2)
             dxf_linie_speichern(sx1, sy1, sx2, sy2, 18, 1, datei_sichern)
 
         Next ikka
@@ -772,28 +772,28 @@ L0:
     End Sub
 
     Public Sub dxf_speichern_biegebemessung(ByVal i, ByVal datei_sichern)
-        GroupCount = LoadEntries(i)
+        GroupNumber = ElementGroups(i)
         Dim ele1, ele2, ele3, ele4 As Integer
-        ele1 = ElementLinks(i, 1)
-        ele2 = ElementLinks(i, 2)
-        ele3 = ElementLinks(i, 3)
-        ele4 = ElementLinks(i, 4)
-        If NodeLinks(GroupCount, 2) > 4 Then '9-knoten Element
-            ele1 = ElementLinks(i, 1)
-            ele2 = ElementLinks(i, 3)
-            ele3 = ElementLinks(i, 5)
-            ele4 = ElementLinks(i, 7)
+        ele1 = ElementNodes(i, 1)
+        ele2 = ElementNodes(i, 2)
+        ele3 = ElementNodes(i, 3)
+        ele4 = ElementNodes(i, 4)
+        If GroupTypes(GroupNumber, 2) > 4 Then '9-knoten Element
+            ele1 = ElementNodes(i, 1)
+            ele2 = ElementNodes(i, 3)
+            ele3 = ElementNodes(i, 5)
+            ele4 = ElementNodes(i, 7)
         End If
 
         Dim sx1, sy1, sx2, sy2, sx3, sy3, sx4, sy4 As Single
-        sx1 = ElementResults(ele1, 1)
-        sy1 = ElementResults(ele1, 2)
-        sx2 = ElementResults(ele2, 1)
-        sy2 = ElementResults(ele2, 2)
-        sx3 = ElementResults(ele3, 1)
-        sy3 = ElementResults(ele3, 2)
-        sx4 = ElementResults(ele4, 1)
-        sy4 = ElementResults(ele4, 2)
+        sx1 = NodeCoordinates(ele1, 1)
+        sy1 = NodeCoordinates(ele1, 2)
+        sx2 = NodeCoordinates(ele2, 1)
+        sy2 = NodeCoordinates(ele2, 2)
+        sx3 = NodeCoordinates(ele3, 1)
+        sy3 = NodeCoordinates(ele3, 2)
+        sx4 = NodeCoordinates(ele4, 1)
+        sy4 = NodeCoordinates(ele4, 2)
         Dim x_elem_mitte, y_elem_mitte As Single
         x_elem_mitte = (sx1 + sx2 + sx3 + sx4) / 4
         y_elem_mitte = (sy1 + sy2 + sy3 + sy4) / 4
@@ -847,28 +847,28 @@ L0:
 
 
 
-        GroupCount = LoadEntries(i)
+        GroupNumber = ElementGroups(i)
         Dim ele1, ele2, ele3, ele4 As Integer
-        ele1 = ElementLinks(i, 1)
-        ele2 = ElementLinks(i, 2)
-        ele3 = ElementLinks(i, 3)
-        ele4 = ElementLinks(i, 4)
-        If NodeLinks(GroupCount, 2) > 4 Then '9-knoten Element
-            ele1 = ElementLinks(i, 1)
-            ele2 = ElementLinks(i, 3)
-            ele3 = ElementLinks(i, 5)
-            ele4 = ElementLinks(i, 7)
+        ele1 = ElementNodes(i, 1)
+        ele2 = ElementNodes(i, 2)
+        ele3 = ElementNodes(i, 3)
+        ele4 = ElementNodes(i, 4)
+        If GroupTypes(GroupNumber, 2) > 4 Then '9-knoten Element
+            ele1 = ElementNodes(i, 1)
+            ele2 = ElementNodes(i, 3)
+            ele3 = ElementNodes(i, 5)
+            ele4 = ElementNodes(i, 7)
         End If
 
         Dim sx1, sy1, sx2, sy2, sx3, sy3, sx4, sy4 As Single
-        sx1 = ElementResults(ele1, 1)
-        sy1 = ElementResults(ele1, 2)
-        sx2 = ElementResults(ele2, 1)
-        sy2 = ElementResults(ele2, 2)
-        sx3 = ElementResults(ele3, 1)
-        sy3 = ElementResults(ele3, 2)
-        sx4 = ElementResults(ele4, 1)
-        sy4 = ElementResults(ele4, 2)
+        sx1 = NodeCoordinates(ele1, 1)
+        sy1 = NodeCoordinates(ele1, 2)
+        sx2 = NodeCoordinates(ele2, 1)
+        sy2 = NodeCoordinates(ele2, 2)
+        sx3 = NodeCoordinates(ele3, 1)
+        sy3 = NodeCoordinates(ele3, 2)
+        sx4 = NodeCoordinates(ele4, 1)
+        sy4 = NodeCoordinates(ele4, 2)
         Dim x_elem_mitte, y_elem_mitte As Single
         x_elem_mitte = (sx1 + sx2 + sx3 + sx4) / 4
         y_elem_mitte = (sy1 + sy2 + sy3 + sy4) / 4
@@ -956,11 +956,11 @@ L0:
                 ' The load layer name depends on the current load case ilast and its type: 1 is
                 ' point load, 3 is surface load, anything else is the plain case. Str adds a
                 ' leading space, so ilast = 2 gives "Load Case  2 Point Load".
-                If LayerIndex(ilast, 2) = 1 Then  '1=Knotenlasten
+                If LoadCaseInfo(ilast, 2) = 1 Then  '1=Knotenlasten
                     layer_name = "Lastfall " + Str(ilast) + " Knotenbelastung"
                     If language = 1 Then layer_name = "Load Case " + Str(ilast) + " Point Load"
                 Else
-                    If LayerIndex(ilast, 2) = 3 Then
+                    If LoadCaseInfo(ilast, 2) = 3 Then
                         layer_name = "Lastfall " + Str(ilast) + " Flächenbelastung"
                         If language = 1 Then layer_name = "Load Case " + Str(ilast) + " Surface Load"
                     Else
@@ -1282,48 +1282,48 @@ L0:
         Dim z() As String = zeile_zerlegen(sr)
         neck = Val(z(0)) : ElementCapacity = Val(z(1)) : ngrup = Val(z(2))
         nelka = Val(z(3)) : nrand = Val(z(4)) : nlast = Val(z(5))
-        ReDim ElementResults(neck, 3)
-        ReDim AbaValues(neck, 6)
-        ReDim ElementLinks(ElementCapacity, 8)
-        ReDim LoadEntries(ElementCapacity)
-        ReDim NodeLinks(Math.Max(ngrup, 100), 5)
-        ReDim ElementLinksKa(Math.Max(nelka, 100), 2)
-        ReDim LayerIndex(20, 2)
+        ReDim NodeCoordinates(neck, 3)
+        ReDim NodeValues(neck, 6)
+        ReDim ElementNodes(ElementCapacity, 8)
+        ReDim ElementGroups(ElementCapacity)
+        ReDim GroupTypes(Math.Max(ngrup, 100), 5)
+        ReDim EdgeLines(Math.Max(nelka, 100), 2)
+        ReDim LoadCaseInfo(20, 2)
         Dim i, j, c As Integer
         For i = 1 To neck
             z = zeile_zerlegen(sr)
             For j = 1 To 3
-                ElementResults(i, j) = Val(z(j - 1))
+                NodeCoordinates(i, j) = Val(z(j - 1))
             Next j
         Next i
         For i = 1 To ngrup
             z = zeile_zerlegen(sr)
             For j = 1 To 3
-                NodeLinks(i, j) = Val(z(j - 1))
+                GroupTypes(i, j) = Val(z(j - 1))
             Next j
         Next i
         For i = 1 To ElementCapacity
             z = zeile_zerlegen(sr)
-            LoadEntries(i) = Val(z(0))
+            ElementGroups(i) = Val(z(0))
             For j = 1 To Math.Min(z.Length - 1, 8)
-                ElementLinks(i, j) = Val(z(j))
+                ElementNodes(i, j) = Val(z(j))
             Next j
         Next i
         For i = 1 To nelka
             z = zeile_zerlegen(sr)
-            ElementLinksKa(i, 1) = Val(z(0)) : ElementLinksKa(i, 2) = Val(z(1))
+            EdgeLines(i, 1) = Val(z(0)) : EdgeLines(i, 2) = Val(z(1))
         Next i
         For i = 1 To nrand
             z = zeile_zerlegen(sr)
-            NodeResults(i, 1) = Val(z(0)) : NodeResults(i, 2) = Val(z(1))
+            SupportValues(i, 1) = Val(z(0)) : SupportValues(i, 2) = Val(z(1))
         Next i
         For c = 1 To nlast
             z = zeile_zerlegen(sr)
-            LayerIndex(c, 2) = Val(z(0)) : LayerIndex(c, 1) = Val(z(1))
-            For i = 1 To LayerIndex(c, 1)
+            LoadCaseInfo(c, 2) = Val(z(0)) : LoadCaseInfo(c, 1) = Val(z(1))
+            For i = 1 To LoadCaseInfo(c, 1)
                 z = zeile_zerlegen(sr)
                 For j = 1 To 3
-                    LayerResults(i, j, c) = Val(z(j - 1))
+                    LoadValues(i, j, c) = Val(z(j - 1))
                 Next j
             Next i
         Next c

@@ -11,7 +11,7 @@ Module Module1
     ''' The % suffix makes 0 an Integer literal, which is widened to Single on assignment.
     ''' </summary>
     Public activation_code As Single = 0%
-    Public ElementValues(100, 3) As Single
+    Public UndeformedCoordinates(100, 3) As Single
     Public fem_name As String
     Public sta_name As String
     Public dxf_name As String
@@ -65,17 +65,17 @@ Module Module1
     Public fyz_g(ElementCapacity) As Single
     Public fyz_max(ElementCapacity) As Single
     Public fyz_min(ElementCapacity) As Single
-    Public AbaValues(ElementCapacity, 6) As Single
+    Public NodeValues(ElementCapacity, 6) As Single
     Public SteelTopX(ElementCapacity) As Single
     Public SteelTopY(ElementCapacity) As Single
     Public SteelBottomX(ElementCapacity) As Single
     Public SteelBottomY(ElementCapacity) As Single
     Public activation As Integer = 0
     Public layer_dimension_alt As Integer = 28
-    Public ElementResults(ElementCapacity, 3) As Single
-    Public ElementLinks(ElementCapacity, 8) As Integer
-    Public LoadEntries(ElementCapacity) As Integer
-    Public NodeLinks(100, 5) As Integer
+    Public NodeCoordinates(ElementCapacity, 3) As Single
+    Public ElementNodes(ElementCapacity, 8) As Integer
+    Public ElementGroups(ElementCapacity) As Integer
+    Public GroupTypes(100, 5) As Integer
     Public asta As Integer = 0
     Public einlesen_abbrechen As Integer = 0
     Public BufferA(10000) As Byte
@@ -122,7 +122,7 @@ Module Module1
     Public layer_zulaessig As Integer = 0
     Public layer_seite As Integer = 1
     Public layer_seite_gesamt As Integer = 1
-    Public ElementLinksKa(100, 2) As Integer
+    Public EdgeLines(100, 2) As Integer
     ''' <summary>
     ''' In a VB.NET declaration list the As clause applies to every name, so all five fields are
     ''' Integer.
@@ -163,7 +163,7 @@ Module Module1
     Public meansdxf_filename As String
     Public meansstruktur_filename As String
 
-    Public GroupCount As Integer
+    Public GroupNumber As Integer
 
     Public name_meansv11 As String
     Public name_cadsystem As String
@@ -239,12 +239,12 @@ Module Module1
     ''' Allocated at startup whether used or not. 50001 × 4 × 21 Singles is about 4.2 million
     ''' values, roughly 16.8 MB.
     ''' </summary>
-    Public LayerResults(50000, 3, 20) As Single
-    Public LayerIndex(20, 2) As Integer
+    Public LoadValues(50000, 3, 20) As Single
+    Public LoadCaseInfo(20, 2) As Integer
     ''' <summary>
     ''' 50001 × 4 Singles, about 0.8 MB, allocated at startup.
     ''' </summary>
-    Public NodeResults(50000, 3) As Single
+    Public SupportValues(50000, 3) As Single
     Public nlast As Integer = 1
     Public nlast_zulaessig As Integer = 20
     Public ilast As Integer = 1

@@ -24,14 +24,14 @@ Module form1
                 z = zeile_zerlegen(sr)
                 If c = ilast And i <= neck Then
                     For j = 1 To 3
-                        AbaValues(i, j) = Val(z(j - 1))
+                        NodeValues(i, j) = Val(z(j - 1))
                     Next j
-                    AbaValues(i, 4) = Val(z(2 + komponente))
+                    NodeValues(i, 4) = Val(z(2 + komponente))
                 End If
             Next i
             For i = 1 To nrand
                 z = zeile_zerlegen(sr)
-                If c = ilast Then NodeResults(i, 3) = Val(z(0))
+                If c = ilast Then SupportValues(i, 3) = Val(z(0))
             Next i
         Next c
         sr.Close()

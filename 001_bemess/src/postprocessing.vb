@@ -1,8 +1,8 @@
 Imports System.IO
 Module postprocessing
     Sub dxf_knoten_numerierung(ByVal datei_sichern)
-        ' Writes each node's value from AbaValues(…, 4) as text beside the node position taken
-        ' from ElementResults columns 1 and 2.
+        ' Writes each node's value from NodeValues(…, 4) as text beside the node position taken
+        ' from NodeCoordinates columns 1 and 2.
         Dim xan, yan, xkp, ykp, hoehe As Single
         Dim gh1 As Integer
         Dim knotentext As String
@@ -15,9 +15,9 @@ Module postprocessing
         'Text ausgeben
         For gh1 = 1 To neck
             ' The value gets two decimals after a leading space, so 3.5 gives " 3.50".
-            knotentext = String.Format(" {0:0.00}", AbaValues(gh1, 4))
-            xkp = ElementResults(gh1, 1)
-            ykp = ElementResults(gh1, 2)
+            knotentext = String.Format(" {0:0.00}", NodeValues(gh1, 4))
+            xkp = NodeCoordinates(gh1, 1)
+            ykp = NodeCoordinates(gh1, 2)
             ' The 11 is the same number that numerierungen_ausgeben passes to dxf_layerbezeichnung
             ' and to its text writes for node numbers.
             Call dxf_text_speichern(xkp, ykp, xan, yan, knotentext, 11, datei_sichern)
@@ -59,11 +59,11 @@ Module postprocessing
         For i = 1 To neck
             'bytes 1 bis 10
             daten = sr.ReadLine()
-            ElementResults(i, 1) = Val(daten)
+            NodeCoordinates(i, 1) = Val(daten)
             ' Kommazahl
             daten = sr.ReadLine()
             ' Screen y grows downward, so it is negated here to point up in the drawing.
-            ElementResults(i, 2) = -Val(daten)
+            NodeCoordinates(i, 2) = -Val(daten)
             ' Kommazahl
         Next
         'x2013 gehen weitere Daten an den Elementbegrenzungslienien entlang
@@ -76,10 +76,10 @@ Module postprocessing
         For i = 1 To neck
             'bytes 1 bis 10
             daten = sr.ReadLine()
-            ElementResults(i, 1) = Val(daten)
+            NodeCoordinates(i, 1) = Val(daten)
             ' Kommazahl
             daten = sr.ReadLine()
-            ElementResults(i, 2) = -Val(daten)
+            NodeCoordinates(i, 2) = -Val(daten)
             ' Kommazahl
         Next
         'legendenposition einlesen
@@ -96,9 +96,9 @@ Module postprocessing
 
         For i = 1 To neck
             daten = sr.ReadLine()
-            ' The per-node values overwrite AbaValues(i, 4), the column that every contour routine
+            ' The per-node values overwrite NodeValues(i, 4), the column that every contour routine
             ' and legende read.
-            AbaValues(i, 4) = Val(daten)
+            NodeValues(i, 4) = Val(daten)
             ' Kommazahl
         Next
 
@@ -137,23 +137,23 @@ L0:     sr.Close()
         ' colour.
         For gi = 1 To anzahl_farben
             For gj = 1 To ElementCapacity
-                GroupCount = LoadEntries(gj)
+                GroupNumber = ElementGroups(gj)
                 'quad(gr8)
-                ii1 = ElementLinks(gj, 1)
-                ii2 = ElementLinks(gj, 2)
-                ii3 = ElementLinks(gj, 3)
-                ii4 = ElementLinks(gj, 4)
+                ii1 = ElementNodes(gj, 1)
+                ii2 = ElementNodes(gj, 2)
+                ii3 = ElementNodes(gj, 3)
+                ii4 = ElementNodes(gj, 4)
                 'schub(gr 8)
-                If NodeLinks(GroupCount, 2) > 4 And NodeLinks(GroupCount, 3) < 70 Then
-                    ii1 = ElementLinks(gj, 1)
-                    ii2 = ElementLinks(gj, 3)
-                    ii3 = ElementLinks(gj, 5)
-                    ii4 = ElementLinks(gj, 7)
+                If GroupTypes(GroupNumber, 2) > 4 And GroupTypes(GroupNumber, 3) < 70 Then
+                    ii1 = ElementNodes(gj, 1)
+                    ii2 = ElementNodes(gj, 3)
+                    ii3 = ElementNodes(gj, 5)
+                    ii4 = ElementNodes(gj, 7)
                 End If
-                x1 = ElementResults(ii1, 1) : y1 = ElementResults(ii1, 2)
-                x2 = ElementResults(ii2, 1) : y2 = ElementResults(ii2, 2)
-                x3 = ElementResults(ii3, 1) : y3 = ElementResults(ii3, 2)
-                x4 = ElementResults(ii4, 1) : y4 = ElementResults(ii4, 2)
+                x1 = NodeCoordinates(ii1, 1) : y1 = NodeCoordinates(ii1, 2)
+                x2 = NodeCoordinates(ii2, 1) : y2 = NodeCoordinates(ii2, 2)
+                x3 = NodeCoordinates(ii3, 1) : y3 = NodeCoordinates(ii3, 2)
+                x4 = NodeCoordinates(ii4, 1) : y4 = NodeCoordinates(ii4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4
                 ym = (y1 + y2 + y3 + y4) / 4
                 ' The first corner's x goes to the y...elm names and its y to the x...elm names; the
@@ -163,7 +163,7 @@ L0:     sr.Close()
                 If xminelm > y1 Then xminelm = y1
                 If xmaxelm < y1 Then xmaxelm = y1
                 ' Example: corner values 10, 20, 30 and 40 give 25.
-                sigmam4 = (AbaValues(ii1, 4) + AbaValues(ii2, 4) + AbaValues(ii3, 4) + AbaValues(ii4, 4)) / 4
+                sigmam4 = (NodeValues(ii1, 4) + NodeValues(ii2, 4) + NodeValues(ii3, 4) + NodeValues(ii4, 4)) / 4
                 ' Bands are half-open: the lower bound is included and the upper excluded. A value
                 ' lying exactly on a shared bound therefore lands in only one band.
                 If (sigmam4 >= legende_werte(gi)) And (sigmam4 < (legende_werte(gi + 1))) Then
@@ -182,10 +182,10 @@ L0:     sr.Close()
         Next gi
         xbspmin = ymaxelm : xbspmax = yminelm
         For gh = 1 To neck
-            If xbspmin < ElementValues(gh, 1) Then xbspmin = ElementValues(gh, 1)
-            If xbspmax > ElementValues(gh, 1) Then xbspmax = ElementValues(gh, 1)
-            If ybspmin < ElementValues(gh, 2) Then ybspmin = ElementValues(gh, 2)
-            If ybspmax > ElementValues(gh, 2) Then ybspmax = ElementValues(gh, 2)
+            If xbspmin < UndeformedCoordinates(gh, 1) Then xbspmin = UndeformedCoordinates(gh, 1)
+            If xbspmax > UndeformedCoordinates(gh, 1) Then xbspmax = UndeformedCoordinates(gh, 1)
+            If ybspmin < UndeformedCoordinates(gh, 2) Then ybspmin = UndeformedCoordinates(gh, 2)
+            If ybspmax > UndeformedCoordinates(gh, 2) Then ybspmax = UndeformedCoordinates(gh, 2)
         Next gh
         ' Example: an extent of 1100 gives 1100 / 100 / 5.5 = 2, so one legend box is 60 units
         ' tall.
@@ -229,12 +229,12 @@ L0:     sr.Close()
 
         ' gh receives the maximum node number stored by legende(). The marker is a diagonal leader
         ' 25 × zoomfaktor long with the value at its end.
-        gh = legende_werte(anzahl_farben + 2) : xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2) : legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+        gh = legende_werte(anzahl_farben + 2) : xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2) : legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
         ' The Max marker uses the top band colour and the Min marker the bottom band colour.
         wert_color = farbe_legende(anzahl_farben)
         Call dxf_linie_speichern(xan, yan, xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 15, 1, datei_sichern)
         Call dxf_text_speichern(xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
-        gh = legende_werte(anzahl_farben + 3) : xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2) : legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+        gh = legende_werte(anzahl_farben + 3) : xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2) : legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
         wert_color = farbe_legende(1)
         Call dxf_linie_speichern(xan, yan, xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 15, 1, datei_sichern)
         Call dxf_text_speichern(xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
@@ -260,23 +260,23 @@ L0:     sr.Close()
         Call legende()
         For gi = 1 To anzahl_farben
             For gj = 1 To ElementCapacity
-                GroupCount = LoadEntries(gj)
+                GroupNumber = ElementGroups(gj)
                 'quad(gr8)
-                ii1 = ElementLinks(gj, 1)
-                ii2 = ElementLinks(gj, 2)
-                ii3 = ElementLinks(gj, 3)
-                ii4 = ElementLinks(gj, 4)
+                ii1 = ElementNodes(gj, 1)
+                ii2 = ElementNodes(gj, 2)
+                ii3 = ElementNodes(gj, 3)
+                ii4 = ElementNodes(gj, 4)
                 'schub(gr 8)
-                If NodeLinks(GroupCount, 2) > 4 And NodeLinks(GroupCount, 3) < 70 Then
-                    ii1 = ElementLinks(gj, 1)
-                    ii2 = ElementLinks(gj, 3)
-                    ii3 = ElementLinks(gj, 5)
-                    ii4 = ElementLinks(gj, 7)
+                If GroupTypes(GroupNumber, 2) > 4 And GroupTypes(GroupNumber, 3) < 70 Then
+                    ii1 = ElementNodes(gj, 1)
+                    ii2 = ElementNodes(gj, 3)
+                    ii3 = ElementNodes(gj, 5)
+                    ii4 = ElementNodes(gj, 7)
                 End If
-                x1 = ElementResults(ii1, 1) : y1 = ElementResults(ii1, 2)
-                x2 = ElementResults(ii2, 1) : y2 = ElementResults(ii2, 2)
-                x3 = ElementResults(ii3, 1) : y3 = ElementResults(ii3, 2)
-                x4 = ElementResults(ii4, 1) : y4 = ElementResults(ii4, 2)
+                x1 = NodeCoordinates(ii1, 1) : y1 = NodeCoordinates(ii1, 2)
+                x2 = NodeCoordinates(ii2, 1) : y2 = NodeCoordinates(ii2, 2)
+                x3 = NodeCoordinates(ii3, 1) : y3 = NodeCoordinates(ii3, 2)
+                x4 = NodeCoordinates(ii4, 1) : y4 = NodeCoordinates(ii4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4
                 ym = (y1 + y2 + y3 + y4) / 4
                 ' The first corner's x goes to the y...elm names and its y to the x...elm names; the
@@ -285,32 +285,32 @@ L0:     sr.Close()
                 If yminelm > x1 Then yminelm = x1
                 If xminelm > y1 Then xminelm = y1
                 If xmaxelm < y1 Then xmaxelm = y1
-                sigmam4 = (AbaValues(ii1, 4) + AbaValues(ii2, 4) + AbaValues(ii3, 4) + AbaValues(ii4, 4)) / 4
+                sigmam4 = (NodeValues(ii1, 4) + NodeValues(ii2, 4) + NodeValues(ii3, 4) + NodeValues(ii4, 4)) / 4
                 ' Each triangle's value is the mean of its two edge nodes and the element mean.
                 ' Example: corners 10, 20, 30 and 40 give a mean of 25, and edge 1–2 gets (10 + 20
                 ' + 25) / 3 ≈ 18.33.
-                sigmam = (AbaValues(ii1, 4) + AbaValues(ii2, 4) + sigmam4) / 3
+                sigmam = (NodeValues(ii1, 4) + NodeValues(ii2, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x1, y1, x2, y2, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(x2, y2, xm, ym, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(xm, ym, x1, y1, 15, 1, datei_sichern)
                 End If
-                sigmam = (AbaValues(ii2, 4) + AbaValues(ii3, 4) + sigmam4) / 3
+                sigmam = (NodeValues(ii2, 4) + NodeValues(ii3, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x2, y2, x3, y3, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(x3, y3, xm, ym, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(xm, ym, x2, y2, 15, 1, datei_sichern)
                 End If
-                sigmam = (AbaValues(ii3, 4) + AbaValues(ii4, 4) + sigmam4) / 3
+                sigmam = (NodeValues(ii3, 4) + NodeValues(ii4, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x3, y3, x4, y4, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(x4, y4, xm, ym, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(xm, ym, x3, y3, 15, 1, datei_sichern)
                 End If
-                sigmam = (AbaValues(ii1, 4) + AbaValues(ii4, 4) + sigmam4) / 3
+                sigmam = (NodeValues(ii1, 4) + NodeValues(ii4, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x1, y1, x4, y4, 15, 1, datei_sichern)
@@ -321,10 +321,10 @@ L0:     sr.Close()
         Next gi
         xbspmin = ymaxelm : xbspmax = yminelm
         For gh = 1 To neck
-            If xbspmin < ElementValues(gh, 1) Then xbspmin = ElementValues(gh, 1)
-            If xbspmax > ElementValues(gh, 1) Then xbspmax = ElementValues(gh, 1)
-            If ybspmin < ElementValues(gh, 2) Then ybspmin = ElementValues(gh, 2)
-            If ybspmax > ElementValues(gh, 2) Then ybspmax = ElementValues(gh, 2)
+            If xbspmin < UndeformedCoordinates(gh, 1) Then xbspmin = UndeformedCoordinates(gh, 1)
+            If xbspmax > UndeformedCoordinates(gh, 1) Then xbspmax = UndeformedCoordinates(gh, 1)
+            If ybspmin < UndeformedCoordinates(gh, 2) Then ybspmin = UndeformedCoordinates(gh, 2)
+            If ybspmax > UndeformedCoordinates(gh, 2) Then ybspmax = UndeformedCoordinates(gh, 2)
         Next gh
         If ymaxelm > xmaxelm Then zoomfaktor = Math.Abs((xbspmin - xbspmax) / 100) Else zoomfaktor = Math.Abs((ybspmin - ybspmax) / 100)
         zoomfaktor = zoomfaktor / 5.5
@@ -358,11 +358,11 @@ L0:     sr.Close()
         Call dxf_text_speichern(xan, yan + 20 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
         legende_zahl = legende_text(3, 1) : wert_color = 8
         Call dxf_text_speichern(xan, yan + 30 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
-        gh = legende_werte(anzahl_farben + 2) : xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2) : legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+        gh = legende_werte(anzahl_farben + 2) : xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2) : legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
         wert_color = farbe_legende(anzahl_farben)
         Call dxf_linie_speichern(xan, yan, xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 15, 1, datei_sichern)
         Call dxf_text_speichern(xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
-        gh = legende_werte(anzahl_farben + 3) : xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2) : legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+        gh = legende_werte(anzahl_farben + 3) : xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2) : legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
         wert_color = farbe_legende(1)
         Call dxf_linie_speichern(xan, yan, xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 15, 1, datei_sichern)
         Call dxf_text_speichern(xan + 25 * zoomfaktor, yan + 25 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
@@ -391,7 +391,7 @@ L0:     sr.Close()
         ii2 = 2
         ii3 = 3
         ii4 = 4
-        If NodeLinks(1, 2) > 4 And NodeLinks(1, 3) < 70 Then
+        If GroupTypes(1, 2) > 4 And GroupTypes(1, 3) < 70 Then
             ii1 = 1
             ii2 = 3
             ii3 = 5
@@ -399,26 +399,26 @@ L0:     sr.Close()
         End If
         For gi = 1 To anzahl_farben
             For gj = 1 To ElementCapacity
-                GroupCount = LoadEntries(gj)
-                kn1 = ElementLinks(gj, ii1)
-                kn2 = ElementLinks(gj, ii2)
-                kn3 = ElementLinks(gj, ii3)
-                kn4 = ElementLinks(gj, ii4)
+                GroupNumber = ElementGroups(gj)
+                kn1 = ElementNodes(gj, ii1)
+                kn2 = ElementNodes(gj, ii2)
+                kn3 = ElementNodes(gj, ii3)
+                kn4 = ElementNodes(gj, ii4)
                 ' Corner 3 repeats node 2 and corner 4 repeats node 1. Only the first two nodes
                 ' then enter the means and the centroid.
-                If NodeLinks(1, 3) < 20 Then
+                If GroupTypes(1, 3) < 20 Then
                     'dreieckknoten prismen pyramiden  festlegen
                     kn3 = kn2 : kn4 = kn1
                 End If
-                x1 = ElementResults(kn1, 1) : y1 = ElementResults(kn1, 2)
-                x2 = ElementResults(kn2, 1) : y2 = ElementResults(kn2, 2)
-                x3 = ElementResults(kn3, 1) : y3 = ElementResults(kn3, 2)
-                x4 = ElementResults(kn4, 1) : y4 = ElementResults(kn4, 2)
+                x1 = NodeCoordinates(kn1, 1) : y1 = NodeCoordinates(kn1, 2)
+                x2 = NodeCoordinates(kn2, 1) : y2 = NodeCoordinates(kn2, 2)
+                x3 = NodeCoordinates(kn3, 1) : y3 = NodeCoordinates(kn3, 2)
+                x4 = NodeCoordinates(kn4, 1) : y4 = NodeCoordinates(kn4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4
                 ym = (y1 + y2 + y3 + y4) / 4
 
-                sigmam4 = (AbaValues(kn1, 4) + AbaValues(kn2, 4) + AbaValues(kn3, 4) + AbaValues(kn4, 4)) / 4
-                sigmam = (AbaValues(kn1, 4) + AbaValues(kn2, 4) + sigmam4) / 3
+                sigmam4 = (NodeValues(kn1, 4) + NodeValues(kn2, 4) + NodeValues(kn3, 4) + NodeValues(kn4, 4)) / 4
+                sigmam = (NodeValues(kn1, 4) + NodeValues(kn2, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x1, y1, x2, y2, 15, 1, datei_sichern)
@@ -427,21 +427,21 @@ L0:     sr.Close()
                     ' The extra line from the edge midpoint to the centroid hatches the triangle.
                     Call dxf_linie_speichern((x1 + x2) / 2, (y1 + y2) / 2, xm, ym, 15, 1, datei_sichern)
                 End If
-                sigmam = (AbaValues(kn2, 4) + AbaValues(kn3, 4) + sigmam4) / 3
+                sigmam = (NodeValues(kn2, 4) + NodeValues(kn3, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x2, y2, x3, y3, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(x3, y3, xm, ym, 15, 1, datei_sichern)
                     Call dxf_linie_speichern((x2 + x3) / 2, (y2 + y3) / 2, xm, ym, 15, 1, datei_sichern)
                 End If
-                sigmam = (AbaValues(kn3, 4) + AbaValues(kn4, 4) + sigmam4) / 3
+                sigmam = (NodeValues(kn3, 4) + NodeValues(kn4, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x3, y3, x4, y4, 15, 1, datei_sichern)
                     Call dxf_linie_speichern(x4, y4, xm, ym, 15, 1, datei_sichern)
                     Call dxf_linie_speichern((x3 + x4) / 2, (y3 + y4) / 2, xm, ym, 15, 1, datei_sichern)
                 End If
-                sigmam = (AbaValues(kn1, 4) + AbaValues(kn4, 4) + sigmam4) / 3
+                sigmam = (NodeValues(kn1, 4) + NodeValues(kn4, 4) + sigmam4) / 3
                 If (sigmam >= legende_werte(gi)) And (sigmam < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x1, y1, x4, y4, 15, 1, datei_sichern)
@@ -452,18 +452,18 @@ L0:     sr.Close()
             Next gj
         Next gi
         ' The start values make the names run backwards. After the loop xbspmin holds the largest
-        ' x and xbspmax the smallest, and likewise for y. Positions from both ElementResults and
-        ' ElementValues are counted.
+        ' x and xbspmax the smallest, and likewise for y. Positions from both NodeCoordinates and
+        ' UndeformedCoordinates are counted.
         For gh = 1 To neck
-            If xbspmin < ElementResults(gh, 1) Then xbspmin = ElementResults(gh, 1)
-            If xbspmax > ElementResults(gh, 1) Then xbspmax = ElementResults(gh, 1)
-            If ybspmin < ElementResults(gh, 2) Then ybspmin = ElementResults(gh, 2)
-            If ybspmax > ElementResults(gh, 2) Then ybspmax = ElementResults(gh, 2)
+            If xbspmin < NodeCoordinates(gh, 1) Then xbspmin = NodeCoordinates(gh, 1)
+            If xbspmax > NodeCoordinates(gh, 1) Then xbspmax = NodeCoordinates(gh, 1)
+            If ybspmin < NodeCoordinates(gh, 2) Then ybspmin = NodeCoordinates(gh, 2)
+            If ybspmax > NodeCoordinates(gh, 2) Then ybspmax = NodeCoordinates(gh, 2)
 
-            If xbspmin < ElementValues(gh, 1) Then xbspmin = ElementValues(gh, 1)
-            If xbspmax > ElementValues(gh, 1) Then xbspmax = ElementValues(gh, 1)
-            If ybspmin < ElementValues(gh, 2) Then ybspmin = ElementValues(gh, 2)
-            If ybspmax > ElementValues(gh, 2) Then ybspmax = ElementValues(gh, 2)
+            If xbspmin < UndeformedCoordinates(gh, 1) Then xbspmin = UndeformedCoordinates(gh, 1)
+            If xbspmax > UndeformedCoordinates(gh, 1) Then xbspmax = UndeformedCoordinates(gh, 1)
+            If ybspmin < UndeformedCoordinates(gh, 2) Then ybspmin = UndeformedCoordinates(gh, 2)
+            If ybspmax > UndeformedCoordinates(gh, 2) Then ybspmax = UndeformedCoordinates(gh, 2)
 
         Next gh
         ' The span of the axis with the larger maximum sets the scale. Example: x from -600 to
@@ -541,22 +541,22 @@ L0:     sr.Close()
         ' units of zoomfaktor.
         If Form3.CheckBox8.Checked = True Then
             gh = legende_werte(anzahl_farben + 2)
-            xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2)
-            If Math.Abs(AbaValues(gh, 4)) < 0.01 Then
-                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00000}", AbaValues(gh, 4))
+            xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2)
+            If Math.Abs(NodeValues(gh, 4)) < 0.01 Then
+                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00000}", NodeValues(gh, 4))
             Else
-                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
             End If
 
             wert_color = 7
             Call dxf_linie_speichern(xan, yan, xan + 25 * zoomfaktor, yan + 20 * zoomfaktor, 15, 1, datei_sichern)
             Call dxf_text_speichern(xan + 25 * zoomfaktor, yan + 20 * zoomfaktor, 5, 0, legende_zahl, 15, datei_sichern)
             gh = legende_werte(anzahl_farben + 3)
-            xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2)
-            If Math.Abs(AbaValues(gh, 4)) < 0.01 Then
-                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00000}", AbaValues(gh, 4))
+            xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2)
+            If Math.Abs(NodeValues(gh, 4)) < 0.01 Then
+                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00000}", NodeValues(gh, 4))
             Else
-                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
             End If
 
             wert_color = 7
@@ -585,27 +585,27 @@ L0:     sr.Close()
         Dim ii1, ii2, ii3, ii4 As Integer
         Dim xm, ym As Single
         ii1 = 1 : ii2 = 2 : ii3 = 3 : ii4 = 4
-        If NodeLinks(1, 2) > 4 And NodeLinks(1, 3) < 70 Then
+        If GroupTypes(1, 2) > 4 And GroupTypes(1, 3) < 70 Then
             ii1 = 1 : ii2 = 3 : ii3 = 5 : ii4 = 7
         End If
         For gi = 1 To anzahl_farben
             For gj = 1 To ElementCapacity
-                GroupCount = LoadEntries(gj)
-                kn1 = ElementLinks(gj, ii1)
-                kn2 = ElementLinks(gj, ii2)
-                kn3 = ElementLinks(gj, ii3)
-                kn4 = ElementLinks(gj, ii4)
-                If NodeLinks(1, 3) < 20 Then
+                GroupNumber = ElementGroups(gj)
+                kn1 = ElementNodes(gj, ii1)
+                kn2 = ElementNodes(gj, ii2)
+                kn3 = ElementNodes(gj, ii3)
+                kn4 = ElementNodes(gj, ii4)
+                If GroupTypes(1, 3) < 20 Then
                     'dreieckknoten prismen pyramiden  festlegen
                     kn3 = kn2 : kn4 = kn1
                 End If
-                x1 = ElementResults(kn1, 1) : y1 = ElementResults(kn1, 2)
-                x2 = ElementResults(kn2, 1) : y2 = ElementResults(kn2, 2)
-                x3 = ElementResults(kn3, 1) : y3 = ElementResults(kn3, 2)
-                x4 = ElementResults(kn4, 1) : y4 = ElementResults(kn4, 2)
+                x1 = NodeCoordinates(kn1, 1) : y1 = NodeCoordinates(kn1, 2)
+                x2 = NodeCoordinates(kn2, 1) : y2 = NodeCoordinates(kn2, 2)
+                x3 = NodeCoordinates(kn3, 1) : y3 = NodeCoordinates(kn3, 2)
+                x4 = NodeCoordinates(kn4, 1) : y4 = NodeCoordinates(kn4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4
                 ym = (y1 + y2 + y3 + y4) / 4
-                sigmam4 = (AbaValues(kn1, 4) + AbaValues(kn2, 4) + AbaValues(kn3, 4) + AbaValues(kn4, 4)) / 4
+                sigmam4 = (NodeValues(kn1, 4) + NodeValues(kn2, 4) + NodeValues(kn3, 4) + NodeValues(kn4, 4)) / 4
                 If (sigmam4 >= legende_werte(gi)) And (sigmam4 < (legende_werte(gi + 1))) Then
                     wert_color = farbe_legende(gi)
                     Call dxf_linie_speichern(x1, y1, x2, y2, 14, 1, datei_sichern)
@@ -622,15 +622,15 @@ L0:     sr.Close()
         ' The legend and the axes below are placed from these extents. With CheckBox4 checked,
         ' zoomfaktor keeps the value the stress contour computed from the same extents.
         For gh = 1 To neck
-            If xbspmin < ElementResults(gh, 1) Then xbspmin = ElementResults(gh, 1)
-            If xbspmax > ElementResults(gh, 1) Then xbspmax = ElementResults(gh, 1)
-            If ybspmin < ElementResults(gh, 2) Then ybspmin = ElementResults(gh, 2)
-            If ybspmax > ElementResults(gh, 2) Then ybspmax = ElementResults(gh, 2)
+            If xbspmin < NodeCoordinates(gh, 1) Then xbspmin = NodeCoordinates(gh, 1)
+            If xbspmax > NodeCoordinates(gh, 1) Then xbspmax = NodeCoordinates(gh, 1)
+            If ybspmin < NodeCoordinates(gh, 2) Then ybspmin = NodeCoordinates(gh, 2)
+            If ybspmax > NodeCoordinates(gh, 2) Then ybspmax = NodeCoordinates(gh, 2)
 
-            If xbspmin < ElementValues(gh, 1) Then xbspmin = ElementValues(gh, 1)
-            If xbspmax > ElementValues(gh, 1) Then xbspmax = ElementValues(gh, 1)
-            If ybspmin < ElementValues(gh, 2) Then ybspmin = ElementValues(gh, 2)
-            If ybspmax > ElementValues(gh, 2) Then ybspmax = ElementValues(gh, 2)
+            If xbspmin < UndeformedCoordinates(gh, 1) Then xbspmin = UndeformedCoordinates(gh, 1)
+            If xbspmax > UndeformedCoordinates(gh, 1) Then xbspmax = UndeformedCoordinates(gh, 1)
+            If ybspmin < UndeformedCoordinates(gh, 2) Then ybspmin = UndeformedCoordinates(gh, 2)
+            If ybspmax > UndeformedCoordinates(gh, 2) Then ybspmax = UndeformedCoordinates(gh, 2)
 
 
         Next gh
@@ -707,22 +707,22 @@ L0:     sr.Close()
         If Form3.CheckBox8.Checked = True Then
 
             gh = legende_werte(anzahl_farben + 2)
-            xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2)
-            If Math.Abs(AbaValues(gh, 4)) < 0.01 Then
-                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00000}", AbaValues(gh, 4))
+            xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2)
+            If Math.Abs(NodeValues(gh, 4)) < 0.01 Then
+                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00000}", NodeValues(gh, 4))
             Else
-                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+                legende_zahl = "Max-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
             End If
 
             wert_color = 7
             Call dxf_linie_speichern(xan, yan, xan + 25 * zoomfaktor, yan + 20 * zoomfaktor, 14, 1, datei_sichern)
             Call dxf_text_speichern(xan + 25 * zoomfaktor, yan + 20 * zoomfaktor, 5, 0, legende_zahl, 14, datei_sichern)
             gh = legende_werte(anzahl_farben + 3)
-            xan = ElementResults(gh, 1) : yan = ElementResults(gh, 2)
-            If Math.Abs(AbaValues(gh, 4)) < 0.01 Then
-                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00000}", AbaValues(gh, 4))
+            xan = NodeCoordinates(gh, 1) : yan = NodeCoordinates(gh, 2)
+            If Math.Abs(NodeValues(gh, 4)) < 0.01 Then
+                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00000}", NodeValues(gh, 4))
             Else
-                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", AbaValues(gh, 4))
+                legende_zahl = "Min-Wert = " + String.Format(" {0:0.00}", NodeValues(gh, 4))
             End If
 
             wert_color = 7
@@ -763,7 +763,7 @@ L0:     sr.Close()
             If Form3.Label68.Text = "Weiss" Then wert_color = 9
             'numerierter knoten
             For gi = 1 To neck
-                x1 = ElementResults(gi, 1) : y1 = ElementResults(gi, 2)
+                x1 = NodeCoordinates(gi, 1) : y1 = NodeCoordinates(gi, 2)
                 ' Str puts a leading space before positive numbers, so Str(12) gives " 12".
                 dummy = Str(gi)
 
@@ -794,25 +794,25 @@ L0:     sr.Close()
             For gj = 1 To ElementCapacity
                 ' The corner choice uses the element's own group, while the triangle test below
                 ' still reads group 1.
-                GroupCount = LoadEntries(gj)
-                ii1 = ElementLinks(gj, 1)
-                ii2 = ElementLinks(gj, 2)
-                ii3 = ElementLinks(gj, 3)
-                ii4 = ElementLinks(gj, 4)
-                If NodeLinks(GroupCount, 2) > 4 And NodeLinks(GroupCount, 3) < 70 Then
-                    ii1 = ElementLinks(gj, 1)
-                    ii2 = ElementLinks(gj, 3)
-                    ii3 = ElementLinks(gj, 5)
-                    ii4 = ElementLinks(gj, 7)
+                GroupNumber = ElementGroups(gj)
+                ii1 = ElementNodes(gj, 1)
+                ii2 = ElementNodes(gj, 2)
+                ii3 = ElementNodes(gj, 3)
+                ii4 = ElementNodes(gj, 4)
+                If GroupTypes(GroupNumber, 2) > 4 And GroupTypes(GroupNumber, 3) < 70 Then
+                    ii1 = ElementNodes(gj, 1)
+                    ii2 = ElementNodes(gj, 3)
+                    ii3 = ElementNodes(gj, 5)
+                    ii4 = ElementNodes(gj, 7)
                 End If
-                If NodeLinks(1, 3) < 20 Then
+                If GroupTypes(1, 3) < 20 Then
                     'dreieckknoten prismen pyramiden  festlegen
                     ii3 = ii2 : ii4 = ii1
                 End If
-                x1 = ElementResults(ii1, 1) : y1 = ElementResults(ii1, 2)
-                x2 = ElementResults(ii2, 1) : y2 = ElementResults(ii2, 2)
-                x3 = ElementResults(ii3, 1) : y3 = ElementResults(ii3, 2)
-                x4 = ElementResults(ii4, 1) : y4 = ElementResults(ii4, 2)
+                x1 = NodeCoordinates(ii1, 1) : y1 = NodeCoordinates(ii1, 2)
+                x2 = NodeCoordinates(ii2, 1) : y2 = NodeCoordinates(ii2, 2)
+                x3 = NodeCoordinates(ii3, 1) : y3 = NodeCoordinates(ii3, 2)
+                x4 = NodeCoordinates(ii4, 1) : y4 = NodeCoordinates(ii4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4  'schwerpunkt für numerierung
                 ym = (y1 + y2 + y3 + y4) / 4
                 dummy = Str(gj)
@@ -824,31 +824,31 @@ L0:     sr.Close()
             ' Group numbers get no layer call and no colour choice of their own. They are written
             ' in whatever wert_color is current, which the element block sets when it ran.
             For gj = 1 To ElementCapacity
-                GroupCount = LoadEntries(gj)
-                ii1 = ElementLinks(gj, 1)
-                ii2 = ElementLinks(gj, 2)
-                ii3 = ElementLinks(gj, 3)
-                ii4 = ElementLinks(gj, 4)
+                GroupNumber = ElementGroups(gj)
+                ii1 = ElementNodes(gj, 1)
+                ii2 = ElementNodes(gj, 2)
+                ii3 = ElementNodes(gj, 3)
+                ii4 = ElementNodes(gj, 4)
                 'schub(gr 8)
-                If NodeLinks(GroupCount, 2) > 4 And NodeLinks(GroupCount, 3) < 70 Then
-                    ii1 = ElementLinks(gj, 1)
-                    ii2 = ElementLinks(gj, 3)
-                    ii3 = ElementLinks(gj, 5)
-                    ii4 = ElementLinks(gj, 7)
+                If GroupTypes(GroupNumber, 2) > 4 And GroupTypes(GroupNumber, 3) < 70 Then
+                    ii1 = ElementNodes(gj, 1)
+                    ii2 = ElementNodes(gj, 3)
+                    ii3 = ElementNodes(gj, 5)
+                    ii4 = ElementNodes(gj, 7)
                 End If
-                If NodeLinks(1, 3) < 20 Then
+                If GroupTypes(1, 3) < 20 Then
                     'dreieckknoten prismen pyramiden  festlegen
                     ii3 = ii2 : ii4 = ii1
                 End If
-                x1 = ElementResults(ii1, 1) : y1 = ElementResults(ii1, 2)
-                x2 = ElementResults(ii2, 1) : y2 = ElementResults(ii2, 2)
-                x3 = ElementResults(ii3, 1) : y3 = ElementResults(ii3, 2)
-                x4 = ElementResults(ii4, 1) : y4 = ElementResults(ii4, 2)
+                x1 = NodeCoordinates(ii1, 1) : y1 = NodeCoordinates(ii1, 2)
+                x2 = NodeCoordinates(ii2, 1) : y2 = NodeCoordinates(ii2, 2)
+                x3 = NodeCoordinates(ii3, 1) : y3 = NodeCoordinates(ii3, 2)
+                x4 = NodeCoordinates(ii4, 1) : y4 = NodeCoordinates(ii4, 2)
                 xm = (x1 + x2 + x3 + x4) / 4  'schwerpunkt für numerierung
                 ym = (y1 + y2 + y3 + y4) / 4
-                ' GroupCount, taken from LoadEntries(gj), is the number printed at the element
+                ' GroupNumber, taken from ElementGroups(gj), is the number printed at the element
                 ' centroid.
-                dummy = Str(GroupCount)
+                dummy = Str(GroupNumber)
                 Call dxf_text_speichern(xm, ym, 5, 0, dummy, 19, datei_sichern)
             Next
         End If
@@ -880,12 +880,12 @@ L0:     sr.Close()
             For iji = 1 To neck
                 ' Strict comparisons keep the first node reached when several nodes share the
                 ' maximum or minimum.
-                If al < AbaValues(iji, 4) Then
-                    al = AbaValues(iji, 4)
+                If al < NodeValues(iji, 4) Then
+                    al = NodeValues(iji, 4)
                     ku = iji 'maximalknoten
                 End If
-                If ao > AbaValues(iji, 4) Then
-                    ao = AbaValues(iji, 4)
+                If ao > NodeValues(iji, 4) Then
+                    ao = NodeValues(iji, 4)
                     minit = iji 'minimalknoten
                 End If
             Next iji

@@ -96,8 +96,8 @@ Public Class DxfTests
               End Sub)
         Assert.Equal(303, neck)
         Assert.Equal(300, ElementCapacity)
-        Assert.Equal(302.0!, ElementResults(303, 1))
-        Assert.Equal(301, ElementLinks(300, 2))
+        Assert.Equal(302.0!, NodeCoordinates(303, 1))
+        Assert.Equal(301, ElementNodes(300, 2))
     End Sub
 
     <Fact>

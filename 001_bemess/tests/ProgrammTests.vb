@@ -94,7 +94,7 @@ Public Class ProgrammTests
             Assert.Contains(sta, DxfTests.Texte(ergebnis, "Verformung"))
             Assert.Equal(3, neck)
             Assert.Equal(2, ElementCapacity)
-            Assert.Equal(1.5!, ElementResults(ElementLinks(2, 2), 2))
+            Assert.Equal(1.5!, NodeCoordinates(ElementNodes(2, 2), 2))
             For Each datei As String In {"pfade.dat", "default.txt", "dxf1", "means.tmp"}
                 Assert.True(File.Exists(Programmordner & datei), datei)
             Next
