@@ -144,21 +144,21 @@ fehler:
         cad_system = TextBox1.Text
         fem_system = TextBox4.Text
         ' These fifteen lines are in the same order bemess_einladen reads them.
-        objWriter.WriteLine(CStr(meansstruktur))
-        objWriter.WriteLine(CStr(meansprinter))
-        objWriter.WriteLine(CStr(meansdxf))
-        objWriter.WriteLine(CStr(element_typ))
-        objWriter.WriteLine(CStr(beton1))
-        objWriter.WriteLine(CStr(betonstahl))
-        objWriter.WriteLine(CStr(schalendicke))
-        objWriter.WriteLine(CStr(betondeckung_unten))
-        objWriter.WriteLine(CStr(betondeckung_oben))
-        objWriter.WriteLine(CStr(staendige_lasten))
-        objWriter.WriteLine(CStr(beiwert_staendige_lasten))
-        objWriter.WriteLine(CStr(beiwert_veraenderliche_lasten))
-        objWriter.WriteLine(CStr(notepad_pfad))
-        objWriter.WriteLine(CStr(cad_system))
-        objWriter.WriteLine(CStr(fem_system))
+        objWriter.WriteLine(meansstruktur)
+        objWriter.WriteLine(meansprinter)
+        objWriter.WriteLine(meansdxf)
+        objWriter.WriteLine(element_typ)
+        objWriter.WriteLine(beton1)
+        objWriter.WriteLine(betonstahl)
+        objWriter.WriteLine(schalendicke)
+        objWriter.WriteLine(betondeckung_unten)
+        objWriter.WriteLine(betondeckung_oben)
+        objWriter.WriteLine(staendige_lasten)
+        objWriter.WriteLine(beiwert_staendige_lasten)
+        objWriter.WriteLine(beiwert_veraenderliche_lasten)
+        objWriter.WriteLine(notepad_pfad)
+        objWriter.WriteLine(cad_system)
+        objWriter.WriteLine(fem_system)
         objWriter.Close()
     End Sub
 
@@ -236,16 +236,16 @@ fehler:
 
         Dim meinInfo As New System.IO.FileInfo("pfade.dat")
         Dim objWriter As New System.IO.StreamWriter("pfade.dat")
-        objWriter.WriteLine(CStr(TextBox8.Text))        'element-typ dxf
-        objWriter.WriteLine(CStr(Text1.Text))           'structure-file
-        objWriter.WriteLine(CStr(Text2.Text))           'printer
-        objWriter.WriteLine(CStr(Text4.Text))           'dxf-file
-        objWriter.WriteLine(CStr(TextBox4.Text))        'fem-programm
-        objWriter.WriteLine(CStr(TextBox1.Text))        'cad-programm
-        objWriter.WriteLine(CStr(TextBox5.Text))        'texteditor
-        objWriter.WriteLine(CStr(TextBox15.Text))
-        objWriter.WriteLine(CStr(TextBox16.Text))
-        objWriter.WriteLine(CStr(TextBox17.Text))
+        objWriter.WriteLine(TextBox8.Text)        'element-typ dxf
+        objWriter.WriteLine(Text1.Text)           'structure-file
+        objWriter.WriteLine(Text2.Text)           'printer
+        objWriter.WriteLine(Text4.Text)           'dxf-file
+        objWriter.WriteLine(TextBox4.Text)        'fem-programm
+        objWriter.WriteLine(TextBox1.Text)        'cad-programm
+        objWriter.WriteLine(TextBox5.Text)        'texteditor
+        objWriter.WriteLine(TextBox15.Text)
+        objWriter.WriteLine(TextBox16.Text)
+        objWriter.WriteLine(TextBox17.Text)
         ' Str puts a leading blank before non-negative numbers.
         objWriter.WriteLine(Str(language))
         objWriter.Close()
@@ -548,10 +548,8 @@ lable21:
         inhalt = 0
 
         texteditor = TextBox5.Text
-        Dim eds As String
         ' Short 8.3 names contain no spaces, so the path needs no quoting.
-        eds = GetShortPathname(texteditor)
-        texteditor = eds
+        texteditor = GetShortPathname(texteditor)
 
         Dim myProcess1 As System.Diagnostics.Process = New System.Diagnostics.Process()
         With myProcess1.StartInfo
@@ -583,7 +581,6 @@ lable21:
     Sub means_mit_cmd_starten()
 
         Dim cmd_parameter1 As String
-        Dim eds As String
         Dim e_file As String
         ' m8.txt is written before the solver starts.
         Call m9_erzeugen()
@@ -597,8 +594,7 @@ lable21:
 
         e_file = TextBox4.Text 'meansv11.exe
         ' Short 8.3 names contain no spaces, so the path needs no quoting.
-        eds = GetShortPathname(e_file)
-        e_file = eds 'e_file ist Name für kurzen pfad
+        e_file = GetShortPathname(e_file) 'e_file ist Name für kurzen pfad
 
         ' The solver is started directly, not through cmd.exe, so it gets the quoted path alone.
         cmd_parameter1 = """" & TextBox8.Text & """"    'dxf-datei
@@ -674,9 +670,7 @@ lable21:
 
         objWriter.WriteLine("1280")
         objWriter.WriteLine("1024")
-        Dim shortname As String
-        shortname = GetShortPathname(dxffem)
-        objWriter.WriteLine(shortname)
+        objWriter.WriteLine(GetShortPathname(dxffem))
         objWriter.Close()
         Call pfad_jobfile()
         ' Dir looks in the current directory, which ChDir set to the application directory.
@@ -688,7 +682,7 @@ lable10:
         Call jobfile()
         ' Without the FEM file the jobfile holds only its first line, so the solver is not started.
         If Dir(Text1.Text) = "" Then Exit Sub
-        Dim shellobj As Process = Process.Start("meansoptxp.exe", "demo")
+        Process.Start("meansoptxp.exe", "demo")
 
     End Sub
     ''' <summary>

@@ -314,10 +314,10 @@ Partial Public Class Form3
         Else
 
             ' Index 6 selects language 1. Index 5 and any later index fall back to language 0.
-            language = CStr(0)
+            language = "0"
 
             If TabControl1.SelectedIndex = 6 Then
-                language = CStr(1)
+                language = "1"
             End If
 
 

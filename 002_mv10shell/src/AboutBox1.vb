@@ -108,7 +108,7 @@ Public NotInheritable Class AboutBox1
         End If
 
         ' Das Handle des Automatenfensters herausholen
-        lhwnd = CType(FindWindow(CInt(0), window), IntPtr)
+        lhwnd = CType(FindWindow(0, window), IntPtr)
         ' Not found: nothing is embedded and the form takes Screen1's height.
         If lhwnd <> 0 Then
             Call SetParent(lhwnd, CType(p.Handle, Integer)) ' Es hat wirklich geklappt 
