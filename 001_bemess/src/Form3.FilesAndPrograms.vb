@@ -486,7 +486,7 @@ lable21:
     End Sub
 
 
-    Sub m9_erzeugen()
+    Sub m8_erzeugen()
         Dim datei As String
         sAppPath1 = System.AppDomain.CurrentDomain.BaseDirectory
         ChDrive(Mid(sAppPath1, 1, 1))
@@ -583,7 +583,7 @@ lable21:
         Dim cmd_parameter1 As String
         Dim e_file As String
         ' m8.txt is written before the solver starts.
-        Call m9_erzeugen()
+        Call m8_erzeugen()
         sAppPath1 = System.AppDomain.CurrentDomain.BaseDirectory
         ChDrive(Mid(sAppPath1, 1, 1))
         ChDir(sAppPath1)

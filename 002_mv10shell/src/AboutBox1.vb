@@ -20,7 +20,7 @@ Public NotInheritable Class AboutBox1
     ''' Detach the embedded solver window first, otherwise it would be destroyed together with this
     ''' form.
     ''' </summary>
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub AboutBox1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ReleaseApplicationAsChild()
 
     End Sub
@@ -34,7 +34,7 @@ Public NotInheritable Class AboutBox1
         Call ShowWindow(lhwnd, SW_NORMAL)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shown before cmdname.txt is read, because its labels are filled from that file.
         Screen1.Show() 'im Hintergrund
 
