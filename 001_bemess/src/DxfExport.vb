@@ -17,7 +17,7 @@ Module DxfExport
         If wert_1 = 1 Then Form3.ProgressBar2.Value = 25
         ' Changing drive and directory to the program folder makes a relative file name resolve
         ' there.
-        sAppPath1 = (System.AppDomain.CurrentDomain.BaseDirectory)
+        sAppPath1 = System.AppDomain.CurrentDomain.BaseDirectory
         ChDrive(Mid(sAppPath1, 1, 1))
         ChDir(sAppPath1)
         sapppath1_haupt = sAppPath1
