@@ -681,7 +681,7 @@ lable10:
         ' The jobfile must exist before meansoptxp.exe starts.
         Call jobfile()
         ' Without the FEM file the jobfile holds only its first line, so the solver is not started.
-        If Dir(Text1.Text) = "" Then Exit Sub
+        If Text1.Text = "" OrElse Dir(Text1.Text) = "" Then Exit Sub
         Process.Start("meansoptxp.exe", "demo")
 
     End Sub
@@ -705,7 +705,7 @@ lable10:
         Dim check2 As String
         check1 = Text1.Text
         ' If the FEM file is missing, the jobfile is closed holding only the job-class line.
-        If Dir(check1) <> "" Then GoTo labelf1
+        If check1 <> "" AndAlso Dir(check1) <> "" Then GoTo labelf1
         MsgBox("FEM-Datei ist nicht vorhanden!")
         objWriter.Close()
         Exit Sub

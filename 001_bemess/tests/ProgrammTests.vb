@@ -78,9 +78,13 @@ Public Class ProgrammTests
                       f.Button17.PerformClick()
                       Assert.Equal({"haus.fem", "haus.STA", "haub.dxf"}, {f.Text1.Text, f.Text2.Text, f.Text4.Text})
                       f.TextBox8.Text = dxf
-                      f.Text1.Text = "/nicht/da.fem"
-                      f.Button18.PerformClick()
-                      Assert.Equal({"FEM-Datei ist nicht vorhanden!"}, Meldungen)
+                      ' A missing and an empty FEM name: the message, a jobfile of one line, no solver.
+                      For Each name As String In {"/nicht/da.fem", ""}
+                          f.Text1.Text = name
+                          f.Button18.PerformClick()
+                          Assert.Equal({"KPD"}, File.ReadAllLines(Programmordner & "jobfile"))
+                      Next
+                      Assert.Equal({"FEM-Datei ist nicht vorhanden!", "FEM-Datei ist nicht vorhanden!"}, Meldungen)
                       f.Button17.PerformClick()
                       Assert.Equal(fem, f.Text1.Text)
                       f.Button5.PerformClick()
@@ -100,7 +104,7 @@ Public Class ProgrammTests
             Next
             Assert.Equal({"KPD", fem, sta}, File.ReadAllLines(Programmordner & "jobfile").Take(3))
             Assert.Equal("3 0", File.ReadAllLines(sta)(0))
-            ' The solver started once: not for the missing FEM file.
+            ' The solver started once: not for the missing or empty FEM name.
             Assert.Equal({"meansoptxp: demo"}, File.ReadAllLines(Programmordner & "stubs.log").Where(Function(z) z.StartsWith("meansoptxp")))
         Finally
             File.Copy(Programmordner & "../../../src/pfade.dat", Programmordner & "pfade.dat", True)
